@@ -1,0 +1,6 @@
+Partial Class dsAttendance
+    Partial Class dtAttendanceDataTable
+
+    End Class
+
+End Class
