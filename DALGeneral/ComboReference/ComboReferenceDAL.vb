@@ -31,30 +31,32 @@ Namespace ComboReference
         End Function
 
         ''' <summary>
-        ''' A known ComboID is updated in place; an unknown one is inserted with that ID.
+        ''' ComboID 0 adds a value (ComboID is an identity column); any other ComboID renames that
+        ''' value. Returns the ComboID saved, or 0 when the save failed.
         ''' </summary>
-        Public Function SaveComboReference(ByVal objInfo As CommonInfo.Config.ComboReferenceInfo) As Boolean
-            Dim strSql As String = ""
+        Public Function SaveComboReference(ByVal objInfo As CommonInfo.Config.ComboReferenceInfo) As Integer
+            Dim strSql As String
             Dim cmd As Common.DbCommand
 
-            strSql &= " IF EXISTS (SELECT ComboID FROM tb_GE_Combo WHERE ComboID = @ComboID) "
-            strSql &= " BEGIN "
-            strSql &= "    UPDATE tb_GE_Combo SET ComboValue = @ComboValue WHERE ComboID = @ComboID "
-            strSql &= " END "
-            strSql &= " ELSE "
-            strSql &= " BEGIN "
-            strSql &= "    INSERT INTO tb_GE_Combo (ComboID, ComboValue, ComboType) VALUES (@ComboID, @ComboValue, @ComboType) "
-            strSql &= " END "
             Try
-                cmd = DB.GetSqlStringCommand(strSql)
-                DB.AddInParameter(cmd, "@ComboID", DbType.Int32, objInfo.ComboID)
-                DB.AddInParameter(cmd, "@ComboValue", DbType.String, objInfo.ComboValue)
-                DB.AddInParameter(cmd, "@ComboType", DbType.String, If(objInfo.ComboType Is Nothing, "", objInfo.ComboType))
-                DB.ExecuteNonQuery(cmd)
-                Return True
+                If objInfo.ComboID = 0 Then
+                    strSql = " INSERT INTO tb_GE_Combo (ComboValue, ComboType) VALUES (@ComboValue, @ComboType)"
+                    strSql = strSql & " SELECT @@IDENTITY"
+                    cmd = DB.GetSqlStringCommand(strSql)
+                    DB.AddInParameter(cmd, "@ComboValue", DbType.String, objInfo.ComboValue)
+                    DB.AddInParameter(cmd, "@ComboType", DbType.String, If(objInfo.ComboType Is Nothing, "", objInfo.ComboType))
+                    Return CInt(DB.ExecuteScalar(cmd))
+                Else
+                    strSql = " UPDATE tb_GE_Combo SET ComboValue = @ComboValue WHERE ComboID = @ComboID"
+                    cmd = DB.GetSqlStringCommand(strSql)
+                    DB.AddInParameter(cmd, "@ComboValue", DbType.String, objInfo.ComboValue)
+                    DB.AddInParameter(cmd, "@ComboID", DbType.Int32, objInfo.ComboID)
+                    DB.ExecuteNonQuery(cmd)
+                    Return objInfo.ComboID
+                End If
             Catch ex As Exception
                 objEvent.AddLog(CommonInfo.EnumClass.EventState.Fail, Now, "frm_GE_ComboReference", "Fail to save Combo Reference : " & objInfo.ComboValue, ex.Message.ToString)
-                Return False
+                Return 0
             End Try
         End Function
 

@@ -12,8 +12,8 @@ Namespace Company
 
         ''' <summary>
         ''' CompanyID 0 gives every company. The columns come in the order of dsCompany2. Text
-        ''' columns come back as "" rather than NULL, and a missing BudgetStart as 1 (January),
-        ''' because the profile form puts them straight into text boxes and a combo index.
+        ''' columns come back as "" rather than NULL, because the profile form puts them straight
+        ''' into text boxes.
         ''' </summary>
         Public Function GetCompany(ByVal CompanyID As Integer) As DataTable
             Dim strSql As String
@@ -21,7 +21,7 @@ Namespace Company
             Dim tmpDt As New DataTable
 
             strSql = " SELECT CompanyID, [Name], ISNULL(Address, '') AS Address, ISNULL(Phone, '') AS Phone, ISNULL(Fax, '') AS Fax, "
-            strSql = strSql & " ISNULL(EMail, '') AS EMail, ISNULL(WebSite, '') AS WebSite, Logo, ISNULL(BudgetStart, 1) AS BudgetStart, "
+            strSql = strSql & " ISNULL(EMail, '') AS EMail, ISNULL(WebSite, '') AS WebSite, Logo, BudgetStart, "
             strSql = strSql & " Sunday, Monday, Tuesday, Wednesday, Thursday, Friday, Saturday, "
             strSql = strSql & " ISNULL(City, '') AS City, ISNULL(State, '') AS State, ISNULL(Zip, '') AS Zip, ISNULL(Country, '') AS Country "
             strSql = strSql & " FROM tb_GE_CompanyProfile WHERE (@CompanyID = 0 OR CompanyID = @CompanyID) ORDER BY CompanyID"
@@ -35,22 +35,26 @@ Namespace Company
             Return tmpDt
         End Function
 
-        Public Function AddCompany(ByVal objInfo As CommonInfo.General.CompanyInfo) As Boolean
+        ''' <summary>
+        ''' Adds the company; CompanyID is an identity column, so the new ID is returned (0 when the
+        ''' company could not be added).
+        ''' </summary>
+        Public Function AddCompany(ByVal objInfo As CommonInfo.General.CompanyInfo) As Integer
             Dim strSql As String
             Dim cmd As Common.DbCommand
 
-            strSql = " INSERT INTO tb_GE_CompanyProfile (CompanyID, [Name], Address, Phone, Fax, EMail, WebSite, Logo, BudgetStart, "
+            strSql = " INSERT INTO tb_GE_CompanyProfile ([Name], Address, Phone, Fax, EMail, WebSite, Logo, BudgetStart, "
             strSql = strSql & " Sunday, Monday, Tuesday, Wednesday, Thursday, Friday, Saturday, City, State, Zip, Country) "
-            strSql = strSql & " VALUES (@CompanyID, @Name, @Address, @Phone, @Fax, @EMail, @WebSite, @Logo, @BudgetStart, "
+            strSql = strSql & " VALUES (@Name, @Address, @Phone, @Fax, @EMail, @WebSite, @Logo, @BudgetStart, "
             strSql = strSql & " @Sunday, @Monday, @Tuesday, @Wednesday, @Thursday, @Friday, @Saturday, @City, @State, @Zip, @Country)"
+            strSql = strSql & " SELECT @@IDENTITY"
             Try
                 cmd = DB.GetSqlStringCommand(strSql)
                 AddCompanyParameters(cmd, objInfo)
-                DB.ExecuteNonQuery(cmd)
-                Return True
+                Return CInt(DB.ExecuteScalar(cmd))
             Catch ex As Exception
                 objEvent.AddLog(CommonInfo.EnumClass.EventState.Fail, Now, "frm_GE_CompanyProfile", "Fail to add Company : " & objInfo.Name, ex.Message.ToString)
-                Return False
+                Return 0
             End Try
         End Function
 
@@ -65,6 +69,7 @@ Namespace Company
             Try
                 cmd = DB.GetSqlStringCommand(strSql)
                 AddCompanyParameters(cmd, objInfo)
+                DB.AddInParameter(cmd, "@CompanyID", DbType.Int32, objInfo.CompanyID)
                 DB.ExecuteNonQuery(cmd)
                 Return True
             Catch ex As Exception
@@ -100,7 +105,6 @@ Namespace Company
         End Function
 
         Private Sub AddCompanyParameters(ByVal cmd As Common.DbCommand, ByVal objInfo As CommonInfo.General.CompanyInfo)
-            DB.AddInParameter(cmd, "@CompanyID", DbType.Int32, objInfo.CompanyID)
             DB.AddInParameter(cmd, "@Name", DbType.String, objInfo.Name)
             DB.AddInParameter(cmd, "@Address", DbType.String, objInfo.Address)
             DB.AddInParameter(cmd, "@Phone", DbType.String, objInfo.Phone)
