@@ -9,6 +9,19 @@ Namespace CalculateAttendance
 
         Dim objCalculateAttendanceDAL As Global.DALTimeAttendance.CalculateAttendance.ICalculateAttendanceDAL
 
+#Region "Constructor"
+
+        Public Sub New()
+
+            objCalculateAttendanceDAL = DALTimeAttendance.Factory.Instance.CreateCalculateAttendanceDAL()
+            objManualAttendanceDAL = DALTimeAttendance.Factory.Instance.CreateManualAttendanceDAL()
+            objDutyRosterDAL = DALTimeAttendance.Factory.Instance.CreateDutyRosterDAL()
+            objShiftBreakTime = New BLTimeAttendance.Shift.BreakTime
+
+        End Sub
+
+#End Region
+
         Public Function CalculateFormulaValue(ByVal EmployeeID As Integer, ByVal CalculatedDate As Date, ByVal DutyIn As Date, ByVal DutyOut As Date, ByVal LeaveType As Integer, ByVal LeaveDay As Single, ByVal OffDay As Single, ByVal ActualIn As Nullable(Of Date), ByVal ActualOut As Nullable(Of Date), ByVal FormulaPolicy As DataTable, ByVal InOutMode As Boolean) As Boolean
             Dim FromDate, ToDate As Date
             Dim Value As Double
@@ -23,7 +36,7 @@ Namespace CalculateAttendance
                     ' to ActualOut. It skips the From/To, rounding and cap settings, but Unit and
                     ' AdjustAll still apply below.
                     If row("FormulaType") = 3 AndAlso OffDay <> 0 AndAlso (ActualIn.HasValue And ActualOut.HasValue) Then
-                        Value = DateDiff(DateInterval.Minute, ActualIn, ActualOut)
+                        Value = DateDiff(DateInterval.Minute, ActualIn.Value, ActualOut.Value)
                     Else
                         ' Any non-zero OffDay, including a half off day of 0.5, drops early OT,
                         ' late and early-out rules.
@@ -365,6 +378,24 @@ Namespace CalculateAttendance
         Public Function GetAttendanceCategory() As DataTable
 
             GetAttendanceCategory = objCalculateAttendanceDAL.GetAttendanceCategory
+
+        End Function
+
+        Public Function GetAttendanceReportByEmployee(ByVal FromDate As Date, ByVal ToDate As Date, ByVal EmployeeCri As String) As DataTable
+
+            Return objCalculateAttendanceDAL.GetAttendanceReportByEmployee(FromDate, ToDate, EmployeeCri)
+
+        End Function
+
+        Public Function GetAttendanceDailyList(ByVal EmpCri As String, ByVal FromDate As Date, ByVal ToDate As Date) As DataTable
+
+            Return objCalculateAttendanceDAL.GetAttendanceDailyList(EmpCri, FromDate, ToDate)
+
+        End Function
+
+        Public Function GetAttendanceGraphByShift(ByVal EmpCri As String, ByVal FromDate As Date, ByVal ToDate As Date) As DataTable
+
+            Return objCalculateAttendanceDAL.GetAttendanceGraphByShift(EmpCri, FromDate, ToDate)
 
         End Function
 

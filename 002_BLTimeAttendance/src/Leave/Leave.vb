@@ -40,8 +40,8 @@ Namespace Leave
 
             dt = objLeaveDAL.SaveLeave(LInfo)
             ' Read straight after the save so it reflects this call, not a later one. It comes
-            ' from the data layer's shared field, not from the returned table.
-            maxID = LeaveMSSQLDAL.maxID
+            ' from the LeaveID the returned table holds, whatever the provider.
+            If dt.Rows.Count > 0 Then maxID = dt.Rows(0)("LeaveID")
 
 
             Return dt

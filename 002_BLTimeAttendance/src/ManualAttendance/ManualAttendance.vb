@@ -121,7 +121,7 @@ Public Class ManualAttendance
                     drNewRow("Is_In") = dtLogs.Rows(indexI)("Is_In")
                     drNewRow("Inactive") = dtLogs.Rows(indexI)("Inactive")
                     dtAttLogs.Rows.Add(drNewRow)
-                    IsLog = IsLog + IsLog
+                    IsLog = IsLog + 1
                     indexI = indexI + 1
                 Loop
                 If IsLog = 0 Then
@@ -340,7 +340,7 @@ Public Class ManualAttendance
                                 drNewRow("Is_In") = dtLogs.Rows(indexI)("Is_In")
                                 drNewRow("Inactive") = dtLogs.Rows(indexI)("Inactive")
                                 dtAttLog.Rows.Add(drNewRow)
-                                IsLog = IsLog + IsLog
+                                IsLog = IsLog + 1
                                 indexI = indexI + 1
                             Loop
                             If IsLog = 0 Then

@@ -5,7 +5,7 @@ Namespace EmployeePolicy
     Public Class EmployeeAutoShiftAccessDAL
         Implements IEmployeeAutoShiftDAL
         Dim DB As Database
-        Dim objEvent As DALGeneral.EventLogs.EventLogDAL
+        Dim objEvent As New DALGeneral.EventLogs.EventLogDAL
         Private Shared ReadOnly _Instance As IEmployeeAutoShiftDAL = New EmployeeAutoShiftAccessDAL()
 
         Private Sub New()

@@ -8,7 +8,7 @@ Namespace EmployeePolicy
 
 #Region "Declaration"
         Dim DB As Database
-        Dim objEvent As EventLogDAL
+        Dim objEvent As New EventLogDAL
         Private Shared ReadOnly _Instance As IEmployeeAutoShiftDAL = New EmployeeAutoShiftMSSQLDAL()
 #End Region
 
