@@ -27,7 +27,21 @@ Public NotInheritable Class DatabaseFactory
             Throw New ConfigurationErrorsException("The connection string """ & objSettings.DefaultDatabase & """ has no providerName.")
         End If
 
-        Return New Database(objConnectionSetting.ConnectionString, DbProviderFactories.GetFactory(objConnectionSetting.ProviderName))
+        Return New Database(objConnectionSetting.ConnectionString, GetFactory(objConnectionSetting.ProviderName))
+    End Function
+
+    ''' <summary>
+    ''' The factory the program's own system.data section registers under the invariant name, else
+    ''' the one DbProviderFactories knows. Mono keeps its built-in registration of a name even where
+    ''' the configuration removes and adds it again, so the configured row is read first.
+    ''' </summary>
+    Private Shared Function GetFactory(ByVal ProviderName As String) As DbProviderFactory
+        Dim dsProviders As DataSet = TryCast(ConfigurationManager.GetSection("system.data"), DataSet)
+        If dsProviders IsNot Nothing AndAlso dsProviders.Tables.Count > 0 Then
+            Dim drProviders() As DataRow = dsProviders.Tables(0).Select("InvariantName = '" & ProviderName.Replace("'", "''") & "'")
+            If drProviders.Length > 0 Then Return DbProviderFactories.GetFactory(drProviders(drProviders.Length - 1))
+        End If
+        Return DbProviderFactories.GetFactory(ProviderName)
     End Function
 
 End Class
