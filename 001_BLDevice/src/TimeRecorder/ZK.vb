@@ -5,7 +5,7 @@ Imports System.Xml
 
 Namespace TimeRecorder
 <Serializable()> Partial Public Class ZK
-    Implements BLDevice.TimeRecorder.ITimeRecorder
+    Implements BLDevice.ITimeRecorder
 
     '___COMMON DEVICE FUNCTION___
     Private ZKControl As New CZKEM
@@ -906,7 +906,7 @@ Namespace TimeRecorder
             bResult = ZKControl.SSR_GetAllUserInfo(MNumber, s, Name, Password, Privilege, Enable)
             ' A TFT machine returns the ID as text and it is converted to Integer here. An ID that
             ' is not numeric, or is too large for Integer, throws.
-            EnrollNumber = s
+            If bResult Then EnrollNumber = s
         Else
             bResult = ZKControl.GetAllUserInfo(MNumber, EnrollNumber, Name, Password, Privilege, Enable)
         End If
@@ -960,7 +960,7 @@ Namespace TimeRecorder
 
         If ZKControl.IsTFTMachine(MNumber) Then
             bResult = ZKControl.SSR_GetGeneralLogData(MNumber, stEnrollNumber, uIdwVerifyMethod, uIdwIsInvalid, uIdwYear, uIdwMonth, uIdwDay, uIdwHour, uIdwMinute, uIdwSecond, tmpWorkCode)
-            sdwEnrollNumber = stEnrollNumber
+            If bResult Then sdwEnrollNumber = stEnrollNumber
         Else
             ' This call returns no seconds, so uIdwSecond keeps its initial 0. Records from these
             ' machines always carry a press time with seconds of zero.
