@@ -5,6 +5,7 @@ cd "$(dirname "$0")/.."
 dotnet build TimeAttendance.sln -nologo -v q
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 export MONO_IOMAP=all
+rm -f tests/bin/Debug/TimeAttendance.db
 set +e
 xvfb-run -a mono "$runner" tests/bin/Debug/Tests.dll -noshadow -parallel none | tee /tmp/ta-tests.log
 rc=${PIPESTATUS[0]}

@@ -1,0 +1,8 @@
+Public Class BLTimeAttendanceClass
+    ''' <summary>
+    ''' Only assigns Global_UserID; the value is not checked. The program's log-in calls it.
+    ''' </summary>
+    Public Shared Sub Set_Global_UserID(ByVal temp_Global_UserID As String)
+        Global_UserID = temp_Global_UserID
+    End Sub
+End Class
