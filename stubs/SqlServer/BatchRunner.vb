@@ -1,7 +1,7 @@
 ' Stand-in for SQL Server's batch execution: parses a T-SQL batch with ScriptDom and runs it
 ' statement by statement on SQLite. It keeps the batch's variables (DECLARE, SET, SELECT @v = …,
 ' string accumulation over rows, bound and output parameters), runs IF/ELSE, WHILE and BEGIN…END
-' itself, transactions, @@IDENTITY/@@ERROR/@@ROWCOUNT, EXEC(@sql) and sp_executesql, and collects
+' itself, transactions, @@IDENTITY/@@ERROR/@@ROWCOUNT and EXEC(@sql), and collects
 ' the result set of every SELECT in order. Each other statement goes to SQLite as rewritten by SqliteWriter.
 Friend Class BatchRunner
 
@@ -139,13 +139,6 @@ Friend Class BatchRunner
                 Session.Rollback()
             Case TypeOf s Is ExecuteStatement
                 RunExecute(CType(s, ExecuteStatement))
-            Case TypeOf s Is RaiseErrorStatement
-                Dim r As RaiseErrorStatement = CType(s, RaiseErrorStatement)
-                Dim severity As Object = Evaluate(r.SecondParameter)
-                If Not TSqlValues.IsNull(severity) AndAlso Convert.ToInt64(severity) > 10 Then Throw TSqlValues.SqlError(CStr(TSqlValues.ToText(Evaluate(r.FirstParameter))))
-            Case TypeOf s Is ThrowStatement
-                Dim t As ThrowStatement = CType(s, ThrowStatement)
-                Throw TSqlValues.SqlError(If(t.Message Is Nothing, "Error", CStr(TSqlValues.ToText(Evaluate(t.Message)))))
             Case TypeOf s Is SetCommandStatement
                 For Each c As SetCommand In CType(s, SetCommandStatement).Commands
                     Dim g As GeneralSetCommand = TryCast(c, GeneralSetCommand)
@@ -366,7 +359,7 @@ Friend Class BatchRunner
         End If
     End Sub
 
-    ''' <summary>EXEC(@sql + '…') and sp_executesql, each run as a batch of its own on this connection.</summary>
+    ''' <summary>EXEC(@sql + '…'), run as a batch of its own on this connection.</summary>
     Private Sub RunExecute(ByVal s As ExecuteStatement)
         Dim entity As ExecutableEntity = s.ExecuteSpecification.ExecutableEntity
         Dim nested As New BatchRunner(_conn, _results)
@@ -378,28 +371,7 @@ Friend Class BatchRunner
             Next
             If sb.ToString().Trim() <> "" Then nested.Run(sb.ToString(), Nothing)
         Else
-            Dim pr As ExecutableProcedureReference = CType(entity, ExecutableProcedureReference)
-            Dim name As String = If(pr.ProcedureReference?.ProcedureReference?.Name?.BaseIdentifier?.Value, "")
-            If Not String.Equals(name, "sp_executesql", StringComparison.OrdinalIgnoreCase) OrElse pr.Parameters.Count = 0 Then Throw TSqlValues.SqlError("Could not find stored procedure '" & name & "'.")
-            Dim stmt As String = CStr(TSqlValues.ToText(Evaluate(pr.Parameters(0).ParameterValue)))
-            Dim outputs As New List(Of Tuple(Of String, VarSlot))
-            If pr.Parameters.Count > 1 Then
-                Dim def As String = CStr(TSqlValues.ToText(Evaluate(pr.Parameters(1).ParameterValue)))
-                def = System.Text.RegularExpressions.Regex.Replace(def, "\b(OUTPUT|OUT)\b", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-                If def.Trim() <> "" Then nested.Run("DECLARE " & def, Nothing)
-                Dim names As List(Of String) = nested._vars.Keys.ToList()
-                For i As Integer = 2 To pr.Parameters.Count - 1
-                    Dim ep As ExecuteParameter = pr.Parameters(i)
-                    Dim target As String = If(ep.Variable IsNot Nothing, ep.Variable.Name, If(i - 2 < names.Count, names(i - 2), Nothing))
-                    If target Is Nothing Then Continue For
-                    nested.Assign(nested.Lookup(target), Evaluate(ep.ParameterValue))
-                    If ep.IsOutput AndAlso TypeOf ep.ParameterValue Is VariableReference Then outputs.Add(Tuple.Create(target, Lookup(CType(ep.ParameterValue, VariableReference).Name)))
-                Next
-            End If
-            nested.Run(stmt, Nothing)
-            For Each o In outputs
-                Assign(o.Item2, nested.Lookup(o.Item1).Value)
-            Next
+            Throw TSqlValues.SqlError("EXEC of a stored procedure is not supported by the stand-in.")
         End If
         If nested.RecordsAffected >= 0 Then RecordsAffected = Math.Max(RecordsAffected, 0) + nested.RecordsAffected
     End Sub

@@ -19,8 +19,7 @@ Friend Class SqliteWriter
 
     Private Shared ReadOnly RewrittenFunctions As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
         "ISNULL", "DATEADD", "DATEDIFF", "DATEPART", "DATENAME", "YEAR", "MONTH", "DAY", "GETDATE", "GETUTCDATE",
-        "SYSDATETIME", "LEN", "CHARINDEX", "SUBSTRING", "ISDATE", "ISNUMERIC", "SPACE", "CONCAT",
-        "DATALENGTH", "SCOPE_IDENTITY", "STR"}
+        "SYSDATETIME", "LEN", "CHARINDEX", "SUBSTRING", "SCOPE_IDENTITY"}
 
     Public Sub New(ByVal root As TSqlFragment, ByVal batch As BatchRunner, ByVal catalog As SchemaCatalog)
         _tokens = root.ScriptTokenStream
@@ -288,13 +287,7 @@ Friend Class SqliteWriter
             Case "LEN" : Return "length(rtrim(" & a(0) & "))"
             Case "CHARINDEX" : Return "TSQL_CHARINDEX(" & a(0) & ", " & a(1) & ", " & a(2) & ")"
             Case "SUBSTRING" : Return "substr(" & a(0) & ", " & a(1) & ", " & a(2) & ")"
-            Case "ISDATE" : Return "TSQL_ISDATE(" & a(0) & ")"
-            Case "ISNUMERIC" : Return "TSQL_ISNUMERIC(" & a(0) & ")"
-            Case "SPACE" : Return "printf('%*s', " & a(0) & ", '')"
-            Case "CONCAT" : Return "(" & String.Join(" || ", p.Select(Function(x) "IFNULL(TSQL_VARCHAR(" & Emit(x) & ", -1, NULL, 0), '')")) & ")"
-            Case "DATALENGTH" : Return "length(CAST(" & a(0) & " AS BLOB))"
             Case "SCOPE_IDENTITY" : Return BindValue(_batch.GlobalVariable("@@IDENTITY"))
-            Case "STR" : Return "printf('%*.*f', " & If(p.Count > 1, a(1), "10") & ", " & If(p.Count > 2, a(2), "0") & ", " & a(0) & ")"
         End Select
         Return EmitTokens(fc.FirstTokenIndex, fc.LastTokenIndex, fc)
     End Function

@@ -24,8 +24,4 @@ Public NotInheritable Class StandInClientFactory
     Public Overrides Function CreateDataAdapter() As DbDataAdapter
         Return New StandInDataAdapter
     End Function
-
-    Public Overrides Function CreateConnectionStringBuilder() As DbConnectionStringBuilder
-        Return New DbConnectionStringBuilder
-    End Function
 End Class

@@ -14,13 +14,6 @@ Public Class StandInConnection
     Friend Session As SessionState
     Friend Catalog As SchemaCatalog
 
-    Public Sub New()
-    End Sub
-
-    Public Sub New(ByVal connectionString As String)
-        _connectionString = connectionString
-    End Sub
-
     Public Overrides Property ConnectionString As String
         Get
             Return _connectionString

@@ -2,11 +2,4 @@
 ' (and sends DataSet changes through its insert, update and delete commands).
 Public Class StandInDataAdapter
     Inherits DbDataAdapter
-
-    Public Sub New()
-    End Sub
-
-    Public Sub New(ByVal selectCommand As DbCommand)
-        Me.SelectCommand = selectCommand
-    End Sub
 End Class

@@ -6,14 +6,6 @@ Public Class StandInParameter
     Private _typeSet As Boolean
     Private _value As Object
 
-    Public Sub New()
-    End Sub
-
-    Public Sub New(ByVal name As String, ByVal value As Object)
-        ParameterName = name
-        Me.Value = value
-    End Sub
-
     Public Overrides Property DbType As DbType
         Get
             If Not _typeSet AndAlso _value IsNot Nothing AndAlso Not TypeOf _value Is DBNull Then Return TypeToDbType(_value.GetType())
@@ -92,12 +84,6 @@ Public Class StandInParameterCollection
     Public Overrides Function Add(ByVal value As Object) As Integer
         _items.Add(CType(value, StandInParameter))
         Return _items.Count - 1
-    End Function
-
-    Public Overloads Function AddWithValue(ByVal parameterName As String, ByVal value As Object) As StandInParameter
-        Dim p As New StandInParameter(parameterName, value)
-        _items.Add(p)
-        Return p
     End Function
 
     Public Overrides Sub AddRange(ByVal values As Array)

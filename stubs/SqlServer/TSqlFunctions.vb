@@ -192,26 +192,4 @@ Friend Module TSqlFunctions
         End Function
     End Class
 
-    <SqliteFunction(Name:="TSQL_ISDATE", Arguments:=1, FuncType:=FunctionType.Scalar)>
-    Public Class FnIsDate
-        Inherits FnBase
-        Protected Overrides Function Run(ByVal args As Object()) As Object
-            Dim d As DateTime
-            Dim v As Object = Arg(args, 0)
-            Return If(TypeOf v Is String AndAlso CStr(v).Trim() <> "" AndAlso TSqlValues.TryParseDate(v, d), 1L, 0L)
-        End Function
-    End Class
-
-    <SqliteFunction(Name:="TSQL_ISNUMERIC", Arguments:=1, FuncType:=FunctionType.Scalar)>
-    Public Class FnIsNumeric
-        Inherits FnBase
-        Protected Overrides Function Run(ByVal args As Object()) As Object
-            Dim v As Object = Arg(args, 0)
-            If TSqlValues.IsNull(v) Then Return 0L
-            If TSqlValues.IsNumber(v) Then Return 1L
-            Dim d As Double
-            Return If(Double.TryParse(v.ToString(), NumberStyles.Float, CultureInfo.InvariantCulture, d), 1L, 0L)
-        End Function
-    End Class
-
 End Module
