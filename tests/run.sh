@@ -7,7 +7,7 @@ runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.conso
 export MONO_IOMAP=all
 rm -f tests/bin/Debug/TimeAttendance.db
 set +e
-xvfb-run -a mono "$runner" tests/bin/Debug/Tests.dll -noshadow -parallel none | tee /tmp/ta-tests.log
+timeout 1500 xvfb-run -a mono "$runner" tests/bin/Debug/Tests.dll -noshadow -parallel none | tee /tmp/ta-tests.log
 rc=${PIPESTATUS[0]}
 set -e
 awk '/Tests  Total:/ { gsub(",", ""); t=$3; f=$7; e=$5; s=$9; printf "Tests: %d passed, %d failed, %d skipped\n", t-f-e-s, f+e, s }' /tmp/ta-tests.log

@@ -253,7 +253,7 @@ Public Class frm_GE_EmployeeSetup
             objEmployee.DeleteEmployeeinTreeView(tvLocation, _EmployeeID)
             ' After a delete, the form shows whatever node is now selected. With no node, or a
             ' department or company node, the fields are blanked.
-            If tvLocation.SelectedNode Is Nothing OrElse Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Or Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+            If tvLocation.SelectedNode Is Nothing OrElse Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Or Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
                 FillFields(Nothing)
             Else
                 Me._EmployeeID = Val(Mid(tvLocation.SelectedNode.Name.ToString, 2))
@@ -290,14 +290,14 @@ Public Class frm_GE_EmployeeSetup
     Private Sub tvLocation_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs)
         Dim objparentNode As TreeNode
         ' Company nodes are never saved from a label edit.
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
             Exit Sub
         End If
 
         objLocationInfo = New CommonInfo.General.LocationInfo
         objLocationInfo.LocationID = CInt(Microsoft.VisualBasic.Right(tvLocation.SelectedNode.Name, tvLocation.SelectedNode.Name.Length - 1))
         SelectNode = CStr(objLocationInfo.LocationID)
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
             objLocationInfo.ParentID = 0
         Else
             objLocationInfo.ParentID = CInt(Microsoft.VisualBasic.Right(tvLocation.SelectedNode.Parent.Name, tvLocation.SelectedNode.Parent.Name.Length - 1))
@@ -331,7 +331,7 @@ Public Class frm_GE_EmployeeSetup
     ''' or a cancelled edit can restore it.
     ''' </summary>
     Private Sub tvLocation_BeforeLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs)
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Then
             TempLocation = tvLocation.SelectedNode.Text
         Else
             e.CancelEdit = True
@@ -360,7 +360,7 @@ Public Class frm_GE_EmployeeSetup
 
                 ' The context menu appears only on department and company nodes. Employee nodes
                 ' get none.
-                If Left(tvLocation.SelectedNode.Name, 1) = "L" Or Left(tvLocation.SelectedNode.Name, 1) = "C" Then
+                If Strings.Left(tvLocation.SelectedNode.Name, 1) = "L" Or Strings.Left(tvLocation.SelectedNode.Name, 1) = "C" Then
                     ctxMenu.Show(CType(tvLocation, Control), location)
                 End If
 
@@ -384,8 +384,8 @@ Public Class frm_GE_EmployeeSetup
             ChangeColor(tvLocation.Nodes(i))
         Next
 
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Or Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
-            If Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Or Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+            If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Then
                 intLocationID = CInt(Mid(tvLocation.SelectedNode.Name.ToString, 2))
                 SelectNode = CStr(intLocationID)
 
@@ -419,7 +419,7 @@ Public Class frm_GE_EmployeeSetup
         Add()
     End Sub
     Private Sub mnuRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRename.Click
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) <> "C" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) <> "C" Then
             tvLocation.LabelEdit = True
             tvLocation.SelectedNode.BeginEdit()
         Else
@@ -433,7 +433,7 @@ Public Class frm_GE_EmployeeSetup
             Exit Sub
         End If
 
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) <> "C" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) <> "C" Then
             If MsgBox("Are you sure want to Delete ? ", MsgBoxStyle.YesNo, "NorlaRen") = MsgBoxResult.No Then
                 Exit Sub
             End If
@@ -445,7 +445,7 @@ Public Class frm_GE_EmployeeSetup
     End Sub
     Private Sub ctxMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ctxMenu.Opening
         ' Company nodes only allow adding a department.
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
             mnuDelete.Visible = False
             mnuRename.Visible = False
         Else
@@ -640,7 +640,7 @@ Public Class frm_GE_EmployeeSetup
 
         ' A department added under a company gets ParentID 0. One added under a department is
         ' nested under it.
-        If Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
             objLocationInfo.ParentID = 0
         Else
             objLocationInfo.ParentID = CInt(Microsoft.VisualBasic.Right(tvLocation.SelectedNode.Name, tvLocation.SelectedNode.Name.Length - 1))

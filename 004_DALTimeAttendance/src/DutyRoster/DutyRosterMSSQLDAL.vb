@@ -52,8 +52,8 @@ Public Class DutyRosterMSSQLDAL
         Using rd As IDataReader = DB.ExecuteReader(DBCmd)
             While rd.Read()
                 ShiftData.ShiftID = rd("ShiftID")
-                ShiftData.DutyIn = rd("DutyIn")
-                ShiftData.DutyOut = rd("DutyOut")
+                ShiftData.DutyIn = CDate(rd("DutyIn"))
+                ShiftData.DutyOut = CDate(rd("DutyOut"))
                 ' The stored times are compared before DutyIn is moved onto CurrentDate. A DutyOut
                 ' earlier than DutyIn means the shift ends the next day: DutyIn 22:00 and DutyOut
                 ' 06:00 on the 5th give the 5th 22:00 to the 6th 06:00.

@@ -327,7 +327,8 @@ CREATE TABLE tb_TA_AttendanceDailyFormula (
     FormulaName nvarchar(100) NOT NULL,
     CalculatedValue float NULL,
     FormulaType varchar(20) NULL,
-    Unit int NULL
+    Unit int NULL,
+    [Description] AS (FormulaName)
 )
 
 CREATE TABLE tb_TA_AttendanceDailyBreakTime (

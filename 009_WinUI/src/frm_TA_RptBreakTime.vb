@@ -1,0 +1,32 @@
+Public Class frm_TA_RptBreakTime
+    Dim objBreakTime As New BLTimeAttendance.Shift.BreakTime
+    Dim objEmployee As New BLGeneral.Employee.Employee
+
+    Private Sub frm_TA_RptBreakTime_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Call Refresh_Tree(True, 1)
+    End Sub
+
+    Private Sub RefreshReport()
+        Dim EmpCri As String
+        Dim dtTmp As DataTable
+        EmpCri = objEmployee.GetTreeItems(tvLocation, "E")
+        If EmpCri = "" Then Exit Sub
+
+        dtTmp = objBreakTime.GetBreakTimeReport(EmpCri, dtpFromDate.Value.Date, dtpToDate.Value.Date)
+
+        If dtTmp.Rows.Count > 0 Then
+            RptViewer.LocalReport.ReportEmbeddedResource = "WinUI.BreakTimeReport.rdlc"
+            RptViewer.LocalReport.DataSources.Clear()
+            RptViewer.LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dsBreakTime_dtBreakTimeReport", dtTmp))
+            RptViewer.RefreshReport()
+        End If
+    End Sub
+
+    Private Sub tspView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspView.Click
+        Call RefreshReport()
+    End Sub
+
+    Private Sub tspClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspClose.Click
+        Me.Close()
+    End Sub
+End Class

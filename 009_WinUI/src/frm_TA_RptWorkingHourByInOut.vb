@@ -1,0 +1,51 @@
+Public Class frm_TA_RptWorkingHourByInOut
+    Dim WithEvents objCalculate As New BLTimeAttendance.CalculateAttendance.CalculateAttendance
+    Dim objEmployee As New BLGeneral.Employee.Employee
+    Dim clsGeneral As New BLGeneral.General.General
+    Dim SessionID As String
+
+    Private Sub frm_TA_RptWorkingHourByInOut_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' Temp tables are cleared only for a non-empty session ID.
+        If SessionID <> "" Then
+            clsGeneral.ClearTempTables(SessionID)
+        End If
+    End Sub
+
+    Private Sub frm_TA_RptWorkingHourByInOut_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        SessionID = ""
+        Call Refresh_Tree(True, 1)
+    End Sub
+
+    Private Sub RefreshReport()
+        Dim EmpCri As String
+        Dim dtTmp As DataTable
+        EmpCri = objEmployee.GetTreeItems(tvLocation, "E")
+        If EmpCri = "" Then Exit Sub
+        ' The roster is built in tmpDutyRoster under this form's session on every view.
+        If SessionID = "" Then SessionID = clsGeneral.GetSessionID()
+
+        pgbReport.Value = 0
+        dtTmp = objCalculate.WorkingHourReport(EmpCri, dtpFromDate.Value.Date, dtpToDate.Value.Date, My.Settings.dtpCustomFormat, My.Settings.dtpTimeCustomFormat, SessionID)
+
+        If dtTmp.Rows.Count > 0 Then
+            RptViewer.LocalReport.ReportEmbeddedResource = "WinUI.WorkingHourByInOutReport.rdlc"
+            RptViewer.LocalReport.DataSources.Clear()
+            RptViewer.LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dsWorkingHour_dtWorkingHourByInOut", dtTmp))
+            RptViewer.RefreshReport()
+        End If
+    End Sub
+
+    Private Sub tspView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspView.Click
+        Call RefreshReport()
+    End Sub
+
+    Private Sub tspClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspClose.Click
+        Me.Close()
+    End Sub
+
+    ' The report raises its progress (0 to 100) once per employee.
+    Private Sub objCalculate_Increase(ByVal Value As Double) Handles objCalculate.Increase
+        pgbReport.Value = CInt(Math.Min(Value, 100))
+        pgbReport.Refresh()
+    End Sub
+End Class
