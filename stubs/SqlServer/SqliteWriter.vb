@@ -248,7 +248,7 @@ Friend Class SqliteWriter
             Dim c As BooleanComparisonExpression = CType(f, BooleanComparisonExpression)
             Dim text As String = Compared(c.FirstExpression, {c.SecondExpression}, c) & EmitTokens(c.FirstExpression.LastTokenIndex + 1, c.SecondExpression.FirstTokenIndex - 1, Nothing) & Compared(c.SecondExpression, {c.FirstExpression}, c)
             ' SQL Server's default collation compares text case-insensitively, also between values that are not columns.
-            If InferKind(c.FirstExpression, ScopeFor(c)) = SqlKind.Text AndAlso InferKind(c.SecondExpression, ScopeFor(c)) = SqlKind.Text Then text &= " COLLATE NOCASE"
+            If InferKind(c.FirstExpression, ScopeFor(c)) = SqlKind.Text AndAlso InferKind(c.SecondExpression, ScopeFor(c)) = SqlKind.Text Then text &= " COLLATE NOCASE "
             Return text
         End If
         If TypeOf f Is ExistsPredicate Then Return " EXISTS " & EmitTokens(f.FirstTokenIndex, f.LastTokenIndex, f)
