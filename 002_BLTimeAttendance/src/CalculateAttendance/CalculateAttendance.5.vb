@@ -58,6 +58,7 @@ Partial Public Class CalculateAttendance
                     TempActualWorkingHours = 0
                     DoWorkingHours = 0
                     DoOTHours = 0
+                    NotIncludeBreakHours = 0
                     Dim DR As DataRow = dtData.NewRow
 
 

@@ -339,6 +339,10 @@ Namespace CalculateAttendance
                     ' This row is only for a shift with no log in its window. A shift whose window
                     ' holds logs but no in time adds no row.
                     If bInTimeExist = False Then
+                        dLeaveDay = rDutyRoster("LeaveDay")
+                        dOffDay = rDutyRoster("OffDay")
+                        dAttendanceDay = 0
+                        dAbsentDay = 1 - dOffDay - dLeaveDay
                         rOutPut = dtbResult.NewRow
                         rOutPut("Date") = Format(rDutyRoster("ShiftDate"), DateFormat)
                         rOutPut("EmployeeID") = rDutyRoster("EmployeeID")
