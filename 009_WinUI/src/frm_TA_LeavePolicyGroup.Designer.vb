@@ -250,7 +250,7 @@ Partial Class frm_TA_LeavePolicyGroup
         '
         'colAvailable
         '
-        Me.colAvailable.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.colAvailable.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.colAvailable.HeaderText = "Available"
         Me.colAvailable.Name = "colAvailable"
         Me.colAvailable.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -278,7 +278,7 @@ Partial Class frm_TA_LeavePolicyGroup
         '
         'colCarry
         '
-        Me.colCarry.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.colCarry.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.colCarry.HeaderText = "Carry"
         Me.colCarry.Name = "colCarry"
         Me.colCarry.Width = 50

@@ -146,6 +146,7 @@ Public Class frm_TA_LeavePolicyGroup
         objLPolicyGroup.DeleteLeavePolicy(LeavePolicyGroupID)
 
         LeavePolicyGroupID = LPolicyGroupID
+        LPolicyGroupInfo.LeavePolicyGroupID = LeavePolicyGroupID
         ' Commits a cell still being edited so its value is read in the loop.
         grdLeavePolicyGroup.EndEdit()
 
@@ -251,7 +252,7 @@ Public Class frm_TA_LeavePolicyGroup
             grdLeavePolicyGroup.Rows.Add()
             ' Cell indexes follow the designer column order: Available, Leave Type, Max Days,
             ' Period, Carry, LeaveID.
-            grdLeavePolicyGroup.Rows(i).Cells(0).Value = dt_LeavePolicyGroup.Rows(i).Item("Available")
+            grdLeavePolicyGroup.Rows(i).Cells(0).Value = CBool(dt_LeavePolicyGroup.Rows(i).Item("Available"))
             grdLeavePolicyGroup.Rows(i).Cells(1).Value = dt_LeavePolicyGroup.Rows(i).Item("LeaveName")
             grdLeavePolicyGroup.Rows(i).Cells(2).Value = dt_LeavePolicyGroup.Rows(i).Item("MaxDay")
 
