@@ -195,6 +195,8 @@ Public Class frm_TA_ManualAttandance
         If strCaption = "" Then Exit Sub
         If objManualAttendance.AddModifyPressTimeReportTitle(e.ColumnIndex, IIf(strCaption = CStr(dcolLog.Tag), "", strCaption), GRID_ID) Then
             dcolLog.HeaderText = strCaption
+            ' Mono repaints the header only when told.
+            grdLog.Invalidate()
         End If
     End Sub
 
