@@ -91,13 +91,19 @@ Public Class ReportViewer
         Return dtReport
     End Function
 
-    ''' <summary>The value as the grid shows it: bytes (a picture) as their length.</summary>
+    ''' <summary>
+    ''' The value as the grid shows it: bytes (a picture) as their length; text of several lines
+    ''' (a calendar day and its shift) on one line, the lines parted by " / ", as a grid cell shows one line.
+    ''' </summary>
     Private Function CellValue(ByVal objValue As Object) As Object
         If objValue Is Nothing Then
             Return DBNull.Value
         End If
         If TypeOf objValue Is Byte() Then
             Return "(" & CType(objValue, Byte()).Length & " bytes)"
+        End If
+        If TypeOf objValue Is String Then
+            Return Replace(Replace(CStr(objValue), vbCrLf, " / "), vbLf, " / ")
         End If
         Return objValue
     End Function

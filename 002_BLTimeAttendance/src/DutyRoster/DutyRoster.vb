@@ -141,6 +141,8 @@ Public Class DutyRoster
             ' Each CriEmp entry goes into the filter as a number, and row 0 is read right after.
             ' Every listed employee therefore needs at least one row in the report.
             dtReportByEmployee.DefaultView.RowFilter = "EmployeeID = " & EmpArr(Row)
+            ' An employee without roster rows gets no calendar, as in MakeTimeSheetReportByEmployee.
+            If dtReportByEmployee.DefaultView.Count = 0 Then Continue For
             EmpID = dtReportByEmployee.DefaultView(0).Item("EmployeeID")
             EmpName = dtReportByEmployee.DefaultView(0).Item("EmployeeName")
 
@@ -503,6 +505,11 @@ Public Class DutyRoster
                 strRow = ""
                 MonthStart = DateAdd(DateInterval.Day, 1, MonthStart)
             End While
+            ' The last day of the range closes the open week even when it is not a Sunday.
+            If Not FlagFirstTime Then
+                drnew("EndDate") = drnew("WeekDate") & " - " & Format(EnDate, dateFormat)
+                dtReport.Rows.Add(drnew)
+            End If
             ' This resets FlagFirstTime so the next shift's first row takes its own WeekDate.
             If Not (drnew Is Nothing) Then FlagFirstTime = True
         Next
