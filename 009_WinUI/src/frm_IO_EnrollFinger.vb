@@ -54,6 +54,8 @@ Public Class frm_IO_EnrollFinger
         mdiMain.Text = "NorlaRen"
     End Sub
     Private Sub frm_IO_EnrollFinger_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Mono stacks the frame pnlDeviceName over the device list, which then takes no click.
+        cboDeviceName.BringToFront()
         FillDeviceTypeCombo()
         If cboDeviceType.Items.Count > 0 Then
             cboDeviceType.SelectedIndex = 0

@@ -428,8 +428,8 @@ Public Class frm_IO_OnlineAttendance
 
         ' The time is sent as text at minute precision, so seconds are dropped: 2:05:37 PM goes as
         ' "02:05 PM". The month name follows the current culture. A return of 0 means the log was
-        ' not saved.
-        i_status = objDeviceSetup.AddEmployeeLog(CInt(EmployeeID), PressTime.ToString("dd-MMM-yyyy hh:mm tt"), DeviceNo, InoutMode, False)
+        ' not saved. A recorder punch of an enroll number no employee has (EmployeeID 0) is not stored.
+        If EmployeeID > 0 Then i_status = objDeviceSetup.AddEmployeeLog(CInt(EmployeeID), PressTime.ToString("dd-MMM-yyyy hh:mm tt"), DeviceNo, InoutMode, False)
         If i_status = 0 Then
             lblStatus.Text = "System cannot save your attendance."
             picStaff.Image = My.Resources.symbol_delete

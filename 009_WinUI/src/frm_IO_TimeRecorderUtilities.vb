@@ -94,6 +94,8 @@ Public Class frm_IO_TimeRecorderUtilities
 
 
     Private Sub frm_IO_MachineSetup_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' Mono raises Disposed a second time for an MDI child, after the device was let go below.
+        If objTimeRecorder Is Nothing Then Exit Sub
         objTimeRecorder.DisConnectDevice()
         ' Assigning Nothing to a WithEvents field removes the DisplayMessage handler from the
         ' device object.

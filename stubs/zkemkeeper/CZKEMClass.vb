@@ -6,8 +6,8 @@
 ' - Log lines added to it since the last look (by a person or a test) are raised as
 '   OnAttTransaction, once RegEvent has asked for events;
 ' - an enrollment started by StartEnroll/StartEnrollEx takes three finger presses, one per look
-'   (OnFingerFeature each), then stores the template on the device and raises OnEnrollFinger
-'   (OnEnrollFingerEx on a TFT machine) with result 0.
+'   (OnFingerFeature each); the look after the third stores the template on the device and raises
+'   OnEnrollFinger (OnEnrollFingerEx on a TFT machine) with result 0.
 ' Events go to the synchronization context that was current at connect (the form's thread).
 '
 ' Templates: bytes 0-1 hold the length (little endian), bytes 2-5 "ZKST". The stand-in has no
@@ -562,8 +562,8 @@ Public Class CZKEMClass
                 objFile = DeviceFile.Load(strPath, strAddress)
                 If strEnrollNumber IsNot Nothing Then
                     intEnrollPresses += 1
-                    lstRaise.Add(Sub() RaiseEvent OnFingerFeature(PRESS_SCORE))
-                    If intEnrollPresses >= ENROLL_PRESSES Then
+                    If intEnrollPresses <= ENROLL_PRESSES Then lstRaise.Add(Sub() RaiseEvent OnFingerFeature(PRESS_SCORE))
+                    If intEnrollPresses > ENROLL_PRESSES Then
                         Dim strNumber As String = strEnrollNumber
                         Dim intFinger As Integer = intEnrollFinger
                         Dim arrTemplate() As Byte = MakeTemplate(strNumber, intFinger)
