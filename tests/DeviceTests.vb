@@ -113,7 +113,7 @@ Public Class DeviceTests
     <Fact>
     Public Sub TimeRecorderUtilitiesAddsEditsAndDeletesAMachine()
         Dim frmUtilities As New WinUI.frm_IO_TimeRecorderUtilities
-        Dim strIP As String = "10.17.1." & New Random().Next(1, 250)
+        Dim strIP As String = "127.17.1." & New Random().Next(1, 250)
         Using objAnswerer As New MessageBoxAnswerer
             frmUtilities.Show()
             FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnNew").PerformClick()
@@ -145,7 +145,7 @@ Public Class DeviceTests
         Dim intEnrollA, intEnrollB As Integer
         Dim intEmployeeA As Integer = NewEmployee("Device Punch A", intEnrollA)
         Dim intEmployeeB As Integer = NewEmployee("Device Punch B", intEnrollB)
-        Dim strIP As String = "10.17.2." & New Random().Next(1, 250)
+        Dim strIP As String = "127.17.2." & New Random().Next(1, 250)
         Dim intMachineID As Integer = NewMachine(strIP)
         ' Three punches of the two employees, one of an enroll number no employee has, one of another day.
         IO.File.WriteAllLines(DeviceFile(strIP), {"Log=" & intEnrollA & "|2037-03-02 08:00:00|0", "Log=" & intEnrollB & "|2037-03-02 08:05:00|0", _
@@ -172,7 +172,7 @@ Public Class DeviceTests
     <Fact>
     Public Sub BackupAndRestoreBringBackTheDevicesUsersAndTemplates()
         Dim objRecorder As BLDevice.ITimeRecorder = BLDevice.TimeRecorder.ZK.Instance
-        Dim strIP As String = "10.17.3." & New Random().Next(1, 250)
+        Dim strIP As String = "127.17.3." & New Random().Next(1, 250)
         Dim strBackup As String = IO.Path.Combine(strFolder, "device.bak")
         ' A template of this device: its length (12) in two bytes, "ZKST", then its data.
         Dim strTemplate As String = Convert.ToBase64String(New Byte() {12, 0, 90, 75, 83, 84, 1, 2, 3, 4, 5, 6})
@@ -199,7 +199,7 @@ Public Class DeviceTests
         Dim objRecorder As BLDevice.ITimeRecorder = BLDevice.TimeRecorder.ZK.Instance
         Dim intEnroll As Integer
         Dim intEmployeeID As Integer = NewEmployee("Device Enroll", intEnroll)
-        Dim strIP As String = "10.17.4." & New Random().Next(1, 250)
+        Dim strIP As String = "127.17.4." & New Random().Next(1, 250)
         Dim lstResults As New List(Of Boolean)
         Dim objResult As BLDevice.ITimeRecorder.EnrollResultEventHandler = Sub(Status) lstResults.Add(Status)
         Dim dtEmployee As DataTable = New BLDevice.DeviceSetup().GetUploadUserNameList(CStr(intEmployeeID))
@@ -295,7 +295,7 @@ Public Class DeviceTests
     Public Sub OnlineAttendanceSavesTheRecordersLivePunchWithTheMessageButNotAnUnknownNumber()
         Dim intEnroll As Integer
         Dim intEmployeeID As Integer = NewEmployee("Kiosk Recorder", intEnroll)
-        Dim strIP As String = "10.17.5." & New Random().Next(1, 250)
+        Dim strIP As String = "127.17.5." & New Random().Next(1, 250)
         Dim intMachineID As Integer = NewMachine(strIP)
         Dim strGeneral As String = SetOption("AttendanceMessage", "Good morning")
         Dim objContext As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
