@@ -191,6 +191,25 @@ Public Class DeviceTests
             objRecorder.DisConnectDevice()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub UploadEmployeeInitialRenamesOnlyTheDevicesOwnUsers()
+        Dim objRecorder As BLDevice.ITimeRecorder = BLDevice.TimeRecorder.ZK.Instance
+        Dim intEnrollA, intEnrollB As Integer
+        NewEmployee("Initial A", intEnrollA)
+        NewEmployee("Initial B", intEnrollB)
+        Dim strIP As String = "127.17.6." & New Random().Next(1, 250)
+        ' A is on the device under another name; B is not on it.
+        IO.File.WriteAllLines(DeviceFile(strIP), {"User=" & intEnrollA & "|Old Name|pw|14|1"})
+        Try
+            Assert.True(objRecorder.ConnectDevice(strIP, 4370))
+            Assert.True(objRecorder.UploadShortName(New BLDevice.DeviceSetup().GetUploadUserNameList("")))
+            Dim dtUsers As DataTable = objRecorder.DownloadEmployeeListFromMachine()
+            Assert.Equal({intEnrollA & " DV" & intEnrollA & " pw 14"}, dtUsers.Rows.Cast(Of DataRow).Select(Function(r) r("EnrollNumber") & " " & r("Name") & " " & r("Password") & " " & r("Privilege")).ToArray())
+        Finally
+            objRecorder.DisConnectDevice()
+        End Try
+    End Sub
 #End Region
 
 #Region "Enroll Employee"
@@ -324,7 +343,7 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub OnlineAttendanceSavesAFingerIdentifiedOnTheTestechScannerAndRefusesVerifinger()
+    Public Sub OnlineAttendanceSavesAFingerIdentifiedOnTheTestechScannerButNotAnUnknownFingerAndRefusesVerifinger()
         Dim intEnroll As Integer
         Dim intEmployeeID As Integer = NewEmployee("Kiosk Finger", intEnroll)
         Dim strFinger As String = "finger " & Guid.NewGuid().ToString("N")
@@ -334,6 +353,9 @@ Public Class DeviceTests
         Dim objTestech As BLDevice.IUSBScanner = BLDevice.USBScanner.Testech.Instance
         Dim frmKiosk As New WinUI.frm_IO_OnlineAttendance
         Dim tmrStop As New Timer With {.Interval = 200}
+        Dim lstIdentified As New List(Of Integer)
+        Dim objResult As BLDevice.IUSBScanner.IdentificationResultEventHandler = Sub(EmployeeID) lstIdentified.Add(EmployeeID)
+        AddHandler objTestech.IdentificationResult, objResult
         Try
             ' Enrolled as Enroll Employee does it: three presses of the same finger.
             Assert.Equal("Success", objTestech.InitializeScanner(Nothing))
@@ -359,13 +381,20 @@ Public Class DeviceTests
                                                End If
                                            End Sub
                 tmrStop.Start()
-                PlaceFinger(strFinger, 1)
+                ' An unknown finger first; the known one once the scanner takes fingers again (two seconds).
+                Call New Threading.Thread(Sub()
+                                              PlaceFinger("unknown " & strFinger, 1).Join()
+                                              Threading.Thread.Sleep(3000)
+                                              PlaceFinger(strFinger, 1)
+                                          End Sub).Start()
                 btnConnect.PerformClick()
                 Assert.Equal({"Fail to Connect Machine." & vbNewLine & "Please register your Verifinger License!", "Successfully Connected."}, objAnswerer.Messages.ToArray())
             End Using
+            Assert.Equal({0, intEmployeeID}, lstIdentified.ToArray())
             Assert.Equal("In", FormDriver.Find(Of Label)(frmKiosk, "lblMode").Text)
             Assert.Equal(1, CountLog(intEmployeeID, -1, 1))
         Finally
+            RemoveHandler objTestech.IdentificationResult, objResult
             tmrStop.Dispose()
             frmKiosk.Close()
             SetOption("USBScanner", strScanner)
