@@ -490,6 +490,15 @@ Friend Class BatchRunner
             If kind = SqlKind.Unknown Then kind = TSqlFunctions.KindOfTypeName(declared(i))
             Dim col As New ResultColumn With {.Name = If(described IsNot Nothing, described(i).Key, names(i))}
             TypeColumn(col, kind, rows, i)
+            ' A smallint or tinyint table column comes back as Int16 or Byte, as SqlClient gives it.
+            Dim narrow As String = declared(i).ToLowerInvariant()
+            If col.Type Is GetType(Integer) AndAlso (narrow = "smallint" OrElse narrow = "tinyint") Then
+                col.Type = If(narrow = "smallint", GetType(Short), GetType(Byte))
+                col.TypeName = narrow
+                For Each r As Object() In rows
+                    If Not TSqlValues.IsNull(r(i)) Then r(i) = Convert.ChangeType(r(i), col.Type)
+                Next
+            End If
             rs.Columns.Add(col)
         Next
         rs.Rows.AddRange(rows)

@@ -649,7 +649,8 @@ Friend Class SqliteWriter
         Return ""
     End Function
 
-    ''' <summary>Names and kinds of a query's result columns, or Nothing when its select list has `*`.</summary>
+    ''' <summary>Names and kinds of a query's result columns; `*` and `alias.*` give the columns of the
+    ''' tables and derived tables they stand for. Nothing when a column cannot be described.</summary>
     Public Function DescribeColumns(ByVal q As QueryExpression) As List(Of KeyValuePair(Of String, SqlKind))
         Dim spec As QuerySpecification = FirstSpec(q)
         If spec Is Nothing Then Return Nothing
@@ -657,9 +658,34 @@ Friend Class SqliteWriter
         Dim scope As ScopeChain = ScopeFor(spec)
         scope = New ScopeChain(scope, Sources(spec.FromClause))
         For Each el As SelectElement In spec.SelectElements
+            Dim star As SelectStarExpression = TryCast(el, SelectStarExpression)
+            If star IsNot Nothing Then
+                Dim starCols As List(Of KeyValuePair(Of String, SqlKind)) = StarColumns(star, Sources(spec.FromClause))
+                If starCols Is Nothing Then Return Nothing
+                result.AddRange(starCols)
+                Continue For
+            End If
             Dim s As SelectScalarExpression = TryCast(el, SelectScalarExpression)
             If s Is Nothing Then Return Nothing
             result.Add(New KeyValuePair(Of String, SqlKind)(OutputName(s), InferKind(s.Expression, scope)))
+        Next
+        Return result
+    End Function
+
+    Private Function StarColumns(ByVal star As SelectStarExpression, ByVal sources As List(Of TableSource)) As List(Of KeyValuePair(Of String, SqlKind))
+        Dim q As String = If(star.Qualifier IsNot Nothing, star.Qualifier.Identifiers.Last().Value, Nothing)
+        Dim result As New List(Of KeyValuePair(Of String, SqlKind))
+        For Each src As TableSource In sources
+            If q IsNot Nothing AndAlso Not String.Equals(src.Alias, q, StringComparison.OrdinalIgnoreCase) AndAlso Not String.Equals(src.Table, q, StringComparison.OrdinalIgnoreCase) Then Continue For
+            If src.Table IsNot Nothing Then
+                Dim info As TableInfo = _catalog.GetTable(src.Table, _batch.Sqlite)
+                If info Is Nothing Then Return Nothing
+                result.AddRange(info.Columns.Select(Function(c) New KeyValuePair(Of String, SqlKind)(c.Name, c.Kind)))
+            Else
+                Dim inner As List(Of KeyValuePair(Of String, SqlKind)) = DescribeColumns(src.Derived)
+                If inner Is Nothing Then Return Nothing
+                result.AddRange(inner)
+            End If
         Next
         Return result
     End Function

@@ -143,7 +143,7 @@ Public Class DutyRosterMSSQLDAL
             '======================================================= Start Updating ShiftID, OffDay and LeaveID from tb_TA_DutyRoster to tmpDutyRoster.
             tmpSQL = " UPDATE TMP SET TMP.ShiftID = DR.ShiftID, TMP.OffDay = DR.IsOff, TMP.LeaveID = DR.LeaveID, TMP.LeaveType = DR.LeaveType"
             tmpSQL &= " FROM tmpDutyRoster AS TMP LEFT OUTER JOIN tb_TA_DutyRoster AS DR "
-            tmpSQL &= " ON TMP.ShiftDate= DR.ShiftDate AND TMP.EmployeeID = DR.EmployeeID AND TMP.SessionID = @SessionID"
+            tmpSQL &= " ON TMP.ShiftDate= DR.ShiftDate AND TMP.EmployeeID = DR.EmployeeID WHERE TMP.SessionID = @SessionID"
 
             '---------------- Setting ShiftIDs from Employee Policy
             tmpSQL &= " UPDATE D SET ShiftID = "
