@@ -114,10 +114,13 @@ Module SubMain
 
     ''' <summary>
     ''' True when Menu holds, at any depth, an item whose Tag is ItemName (every mdiMain item's
-    ''' Tag is its own name).
+    ''' Tag is its own name) and the logged-in user's level may use it as MenuBuilder decides:
+    ''' Administrator every item, another level the items ticked for it and those with no menu row.
     ''' </summary>
     Public Function IsMainMenuItemExist(ByVal Menu As System.Windows.Forms.MainMenu, ByVal ItemName As String) As Boolean
-        Return FindMenuItem(Menu.MenuItems, ItemName)
+        If FindMenuItem(Menu.MenuItems, ItemName) = False Then Return False
+        If StrComp(Global_UserLevel, "Administrator", CompareMethod.Text) = 0 Then Return True
+        Return New BLGeneral.UserManagement.UserLevel().GetUserMenu(Global_UserLevelID).Select("MenuName = '" & ItemName & "' AND Allowed = 0").Length = 0
     End Function
 
     Private Function FindMenuItem(ByVal Items As Menu.MenuItemCollection, ByVal ItemName As String) As Boolean

@@ -162,9 +162,12 @@ Public Class mdiMain
         Me.Show()
         Me.WindowState = FormWindowState.Maximized
         objUserLevel = New BLGeneral.UserManagement.MenuBuilder
-        ' Menus are filtered again for the newly logged-in user. Only the user-level pass is
-        ' repeated; the InOutMode rule from Load is not.
+        ' Menus are filtered again for the newly logged-in user, then the InOutMode rule of Load
+        ' is applied again, since the user-level pass shows Auto Shift Assignment to a level that
+        ' may use it whatever the option says.
         Call objUserLevel.UserMenuLevelCheck(Me.MainMenu1, Global_UserLevel, Global_UserLevelID, "IOTAPRTX")
+        Dim sInOutMode As String = CStr(New BLGeneral.ApplicationOption.ApplicationOption().GetApplicationOptionByKeyName("InOutMode", Global_UserID))
+        If IsMainMenuItemExist(Me.MainMenu1, "mnu_TA_EmployeeAutoShift") Then Me.mnu_TA_EmployeeAutoShift.Visible = If(sInOutMode = "", False, CBool(sInOutMode))
     End Sub
 #End Region
 
