@@ -224,7 +224,7 @@ Public Class EmployeeDAL
 
         Dim strSql As String = ""
 
-        strSql = "SELECT distinct E.EmployeeID As [@EmployeeID],EnrollNumber As [@EnrollNumber], E.EmployeeCode AS [Initial], E.EmployeeName ,D.ComboValue As Designation,C.[Name] As Company, "
+        strSql = "SELECT distinct E.EmployeeID As [@EmployeeID],EnrollNumber As [@EnrollNumber], E.EmployeeCode AS EmployeeCode, E.EmployeeName ,D.ComboValue As Designation,C.[Name] As Company, "
         strSql = strSql & " L.[Description] As Location, LPG.[Description] As LeavePolicyGroup, S.[Description] As Shift "
         strSql = strSql & " FROM  ((((((tb_GE_Employee E LEFT JOIN "
         strSql = strSql & " tb_GE_Location L ON E.LocationID = L.LocationID ) LEFT JOIN "

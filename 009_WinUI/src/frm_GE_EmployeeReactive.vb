@@ -167,6 +167,8 @@ Public Class frm_GE_EmployeeReactive
         ' Nodes whose names start with L or C are left plain. Any other node is highlighted and
         ' its parent is made bold.
         If Microsoft.VisualBasic.Left(tvLocation.SelectedNode.Name.ToString, 1) = "L" Or Microsoft.VisualBasic.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+            ' A company or department node names no employee: its ID is not an EmployeeID.
+            Exit Sub
         Else
             tvLocation.SelectedNode.Parent.NodeFont = New Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
             tvLocation.SelectedNode.Text = tvLocation.SelectedNode.Text

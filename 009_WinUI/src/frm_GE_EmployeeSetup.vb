@@ -297,7 +297,8 @@ Public Class frm_GE_EmployeeSetup
         objLocationInfo = New CommonInfo.General.LocationInfo
         objLocationInfo.LocationID = CInt(Microsoft.VisualBasic.Right(tvLocation.SelectedNode.Name, tvLocation.SelectedNode.Name.Length - 1))
         SelectNode = CStr(objLocationInfo.LocationID)
-        If Strings.Left(tvLocation.SelectedNode.Name.ToString, 1) = "C" Then
+        ' The parent tells: right under a company ParentID is 0, else the parent department's ID.
+        If Strings.Left(tvLocation.SelectedNode.Parent.Name.ToString, 1) = "C" Then
             objLocationInfo.ParentID = 0
         Else
             objLocationInfo.ParentID = CInt(Microsoft.VisualBasic.Right(tvLocation.SelectedNode.Parent.Name, tvLocation.SelectedNode.Parent.Name.Length - 1))
@@ -529,7 +530,8 @@ Public Class frm_GE_EmployeeSetup
             ' Concatenating "" turns a DBNull name into an empty string before Trim.
             txtName.Text = CStr(dr("EmployeeName") & "").Trim()
             dtpEmpDate.Value = CDate(IIf(IsDBNull(dr("DOE")), Today(), dr("DOE")))
-            cboDesign.SelectedValue = Val(IIf(IsDBNull(dr("DesignationID")), 0, dr("DesignationID")))
+            ' As Integer, the ComboID's type: Mono's list finds no Double (Val's) value.
+            cboDesign.SelectedValue = CInt(Val(IIf(IsDBNull(dr("DesignationID")), 0, dr("DesignationID"))))
 
             intLocationID = CInt(dr("LocationID").ToString())
             txtEmailAddress.Text = IIf(IsDBNull(dr("Email")), "", dr("Email"))
@@ -762,7 +764,8 @@ Public Class frm_GE_EmployeeSetup
             Exit Sub
         End If
         ' Each change is committed straight away, so values are in the data source before saving.
-        grdCustomEmployeeField.EndEdit()
+        ' Only while the cell is still dirty: Mono raises this event from inside EndEdit again.
+        If grdCustomEmployeeField.IsCurrentCellDirty Then grdCustomEmployeeField.EndEdit()
     End Sub
 
     Private Sub TabControl1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles TabControl1.DrawItem

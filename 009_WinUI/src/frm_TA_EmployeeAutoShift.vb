@@ -87,7 +87,8 @@ Public Class frm_TA_EmployeeAutoShift
                 chkDateEndsTime.Name = dtAutoShift.Columns(idx + 1).Caption
                 chkDateEndsTime.ValueType = GetType(Boolean)
                 chkDateEndsTime.HeaderText = dtAutoShift.Columns(idx).Caption
-                chkDateEndsTime.FlatStyle = FlatStyle.Popup
+                ' Flat: Mono's check box cells refuse Popup.
+                chkDateEndsTime.FlatStyle = FlatStyle.Flat
                 chkDateEndsTime.DefaultCellStyle.SelectionBackColor = Color.White
                 chkDateEndsTime.DefaultCellStyle.SelectionForeColor = Color.Black
                 grdAutoShift.Columns.Add(chkDateEndsTime)
@@ -104,7 +105,8 @@ Public Class frm_TA_EmployeeAutoShift
             ' Table column i lands in grid column 3 + (i - 3) / 2. For example, table column 5
             ' goes to grid column 4.
             For i As Integer = 3 To dtAutoShift.Columns.Count - 1 Step 2
-                grdAutoShift.Rows(idx).Cells(ColCount).Value = dtAutoShift.Rows(idx).Item(i)
+                ' As Boolean: Mono ticks a check box cell only for a Boolean value.
+                grdAutoShift.Rows(idx).Cells(ColCount).Value = CBool(dtAutoShift.Rows(idx).Item(i))
                 ColCount = ColCount + 1
             Next
             ColCount = 3

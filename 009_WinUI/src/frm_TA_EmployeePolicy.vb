@@ -381,7 +381,7 @@ Public Class frm_TA_EmployeePolicy
         grd.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
     End Sub
 
-    Private Sub grd_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub grd_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grd.CellMouseDown
         rowIndex = e.RowIndex
         colIndex = e.ColumnIndex
         If (e.RowIndex > -1 And e.ColumnIndex > -1) Then
@@ -392,7 +392,19 @@ Public Class frm_TA_EmployeePolicy
     End Sub
 
 
-    Private Sub grd_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub grd_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles grd.DataError
+        ' Mono's combo cell parses the shown text instead of taking the chosen item, so its commit
+        ' fails here: the chosen item's value is put in the cell and the edit is closed.
+        If (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 AndAlso TypeOf grd.EditingControl Is ComboBox Then
+            If Not Equals(grd.CurrentCell.Value, CType(grd.EditingControl, ComboBox).SelectedValue) Then grd.CurrentCell.Value = CType(grd.EditingControl, ComboBox).SelectedValue
+            grd.CancelEdit()
+        End If
+    End Sub
+
+    Private Sub grd_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles grd.EditingControlShowing
+        ' Mono opens a combo cell on its first item; the cell's own value is chosen instead, so that
+        ' leaving the cell without a choice keeps it.
+        If TypeOf e.Control Is ComboBox AndAlso Not IsDBNull(grd.CurrentCell.Value) Then CType(e.Control, ComboBox).SelectedValue = grd.CurrentCell.Value
     End Sub
 
     Private Sub btnView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView.Click
@@ -412,7 +424,8 @@ Public Class frm_TA_EmployeePolicy
         ' weekdays first, and the copied weekday values then overwrite it.
         For rows As Integer = 0 To grd.Rows.Count - 1
             For cells As Integer = 3 To grd.Columns.Count - 1
-                grd.Rows(rows).Cells(cells).Value = Row1.Cells(cells).Value
+                ' Only changed cells are written: Mono raises CellValueChanged for an unchanged value too.
+                If Not Equals(grd.Rows(rows).Cells(cells).Value, Row1.Cells(cells).Value) Then grd.Rows(rows).Cells(cells).Value = Row1.Cells(cells).Value
             Next
         Next
 
@@ -428,7 +441,7 @@ Public Class frm_TA_EmployeePolicy
 
         Dim cellValue As Object = grd.Rows(rowIndex).Cells(colIndex).Value
         For rows As Integer = 0 To grd.Rows.Count - 1
-            grd.Rows(rows).Cells(colIndex).Value = cellValue
+            If Not Equals(grd.Rows(rows).Cells(colIndex).Value, cellValue) Then grd.Rows(rows).Cells(colIndex).Value = cellValue
         Next
 
     End Sub
@@ -500,7 +513,8 @@ Public Class frm_TA_EmployeePolicy
     ''' </summary>
     Private Sub grd_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellValueChanged
         If grd.Columns(e.ColumnIndex).Name.ToString = "Shift" Then
-            grd.EndEdit()
+            ' Only while the cell is still dirty: Mono raises this event from inside EndEdit again.
+            If grd.IsCurrentCellDirty Then grd.EndEdit()
             Dim cellvalue As Object = grd.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             ' Writing these cells raises CellValueChanged again, but only for weekday columns, so
             ' the Shift branch does not run again.

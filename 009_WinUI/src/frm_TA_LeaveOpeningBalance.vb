@@ -87,7 +87,7 @@ Public Class frm_TA_LeaveOpeningBalance
 
 
     Private Sub Clear()
-        dtpDate.Text = Now
+        dtpDate.Value = Now
         grd.Rows.Clear()
     End Sub
 
@@ -127,8 +127,8 @@ Public Class frm_TA_LeaveOpeningBalance
     Private Sub grd_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles grd.CellValidating
         If grd.Columns(e.ColumnIndex).ReadOnly Then Exit Sub
         ' Blank input is allowed, meaning no balance. Anything else must be numeric before the
-        ' cell can be left.
-        If e.FormattedValue <> "" Then
+        ' cell can be left. (Mono passes the parsed value here, or DBNull, not the typed text.)
+        If e.FormattedValue & "" <> "" Then
             If Not (IsNumeric(e.FormattedValue)) Then
                 MsgBox("Invalid Data because it is not Numeric.", MsgBoxStyle.Critical, "NorlaRen")
                 e.Cancel = True
