@@ -25,14 +25,5 @@ Namespace My
                 Me.MainForm = My.Forms.mdiMain
             End If
         End Sub
-
-        ''' <summary>
-        ''' An exception that no form catches is shown and the program goes on, as the Windows Forms
-        ''' error dialog lets it; Mono would end the program instead.
-        ''' </summary>
-        Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
-            MsgBox(e.Exception.Message, MsgBoxStyle.Critical, "NorlaRen")
-            e.ExitApplication = False
-        End Sub
     End Class
 End Namespace
