@@ -76,7 +76,6 @@ Public Class ReportTests1
     ''' </summary>
     Private Function ViewReport(ByVal frmReport As Form, Optional ByVal EmployeeIDs() As Integer = Nothing, Optional ByVal ToDate As Date = Nothing, _
                                 Optional ByVal Columns() As String = Nothing) As DataTable
-        Dim objViewer As Microsoft.Reporting.WinForms.ReportViewer
         frmReport.Show()
         Try
             For Each intEmployeeID As Integer In If(EmployeeIDs, New Integer() {9801, 9802})
@@ -94,15 +93,23 @@ Public Class ReportTests1
             Next
             tspReport.Items("tspView").PerformClick()
 
-            objViewer = CType(frmReport.Controls.Find("RptViewer", True)(0), Microsoft.Reporting.WinForms.ReportViewer)
-            If objViewer.LocalReport.DataSources.Count = 0 Then
-                Return Nothing
-            End If
-            Assert.DoesNotContain("#Error", ShownValues(objViewer).OfType(Of String))
-            Return CType(objViewer.LocalReport.DataSources(0).Value, DataTable)
+            Return ShownTable(frmReport)
         Finally
             frmReport.Close()
         End Try
+    End Function
+
+    ''' <summary>
+    ''' The table the form handed to its report viewer (Nothing when it handed none), after checking
+    ''' that no field the viewer shows reads #Error.
+    ''' </summary>
+    Friend Shared Function ShownTable(ByVal frmReport As Form) As DataTable
+        Dim objViewer As Microsoft.Reporting.WinForms.ReportViewer = CType(frmReport.Controls.Find("RptViewer", True)(0), Microsoft.Reporting.WinForms.ReportViewer)
+        If objViewer.LocalReport.DataSources.Count = 0 Then
+            Return Nothing
+        End If
+        Assert.DoesNotContain("#Error", ShownValues(objViewer).OfType(Of String))
+        Return CType(objViewer.LocalReport.DataSources(0).Value, DataTable)
     End Function
 
     ''' <summary>The values of every grid the viewer shows.</summary>

@@ -19,7 +19,6 @@ Public Class ReportTests2
     ''' the viewer, or Nothing when it handed none. Every field the .rdlc lists must show (no "#Error").
     ''' </summary>
     Private Function ViewReport(ByVal frmReport As Form, Optional ByVal intEmployeeID As Integer = CalculateAttendanceFixture.EmployeeID) As DataTable
-        Dim objViewer As Microsoft.Reporting.WinForms.ReportViewer
         frmReport.Show()
         Try
             CType(frmReport.Controls.Find("tvLocation", True)(0), TreeView).Nodes.Find("E" & intEmployeeID, True)(0).Checked = True
@@ -31,21 +30,10 @@ Public Class ReportTests2
             Next
             CType(frmReport.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items("tspView").PerformClick()
 
-            objViewer = CType(frmReport.Controls.Find("RptViewer", True)(0), Microsoft.Reporting.WinForms.ReportViewer)
-            If objViewer.LocalReport.DataSources.Count = 0 Then
-                Return Nothing
-            End If
-            Assert.DoesNotContain("#Error", ShownValues(objViewer).OfType(Of String))
-            Return CType(objViewer.LocalReport.DataSources(0).Value, DataTable)
+            Return ReportTests1.ShownTable(frmReport)
         Finally
             frmReport.Close()
         End Try
-    End Function
-
-    ''' <summary>The values of every grid the viewer shows.</summary>
-    Private Shared Function ShownValues(ByVal ctlParent As Control) As IEnumerable(Of Object)
-        Return ctlParent.Controls.Cast(Of Control).SelectMany(Function(ctl) If(TypeOf ctl Is DataGridView, _
-            CType(CType(ctl, DataGridView).DataSource, DataTable).Rows.Cast(Of DataRow).SelectMany(Function(dr) dr.ItemArray), ShownValues(ctl)))
     End Function
 
     <Fact>
