@@ -144,4 +144,25 @@ Module SubMain
         Return DateDiff(Interval, Time1, Time2)
     End Function
 
+    ''' <summary>
+    ''' Shows a dialog that ends itself with Dispose. Under Mono that leaves the other open forms
+    ''' disabled, so the ones enabled before are enabled again.
+    ''' </summary>
+    Public Sub ShowModal(ByVal frmDialog As Form)
+        Dim lstEnabled As New List(Of Form)
+        For Each frmOpen As Form In Application.OpenForms
+            If frmOpen.Enabled Then lstEnabled.Add(frmOpen)
+        Next
+        frmDialog.ShowDialog()
+        For Each frmOpen As Form In lstEnabled
+            If Not frmOpen.IsDisposed Then frmOpen.Enabled = True
+        Next
+    End Sub
+
+    ''' <summary>A grid or table value as Boolean: Nothing, null and empty text are False.</summary>
+    Public Function ToBool(ByVal Value As Object) As Boolean
+        If IsNothing(Value) OrElse IsDBNull(Value) OrElse CStr(Value) = "" Then Return False
+        Return CBool(Value)
+    End Function
+
 End Module

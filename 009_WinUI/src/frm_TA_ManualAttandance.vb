@@ -276,26 +276,6 @@ Public Class frm_TA_ManualAttandance
         IsSaveConfirm = False
         Return True
     End Function
-
-    Private Function ToBool(ByVal Value As Object) As Boolean
-        If IsNothing(Value) OrElse IsDBNull(Value) OrElse CStr(Value) = "" Then Return False
-        Return CBool(Value)
-    End Function
-
-    ''' <summary>
-    ''' Shows a dialog that ends itself with Dispose. Under Mono that leaves the other open forms
-    ''' disabled, so the ones enabled before are enabled again.
-    ''' </summary>
-    Private Sub ShowModal(ByVal frmDialog As Form)
-        Dim lstEnabled As New List(Of Form)
-        For Each frmOpen As Form In Application.OpenForms
-            If frmOpen.Enabled Then lstEnabled.Add(frmOpen)
-        Next
-        frmDialog.ShowDialog()
-        For Each frmOpen As Form In lstEnabled
-            If Not frmOpen.IsDisposed Then frmOpen.Enabled = True
-        Next
-    End Sub
 #End Region
 
 End Class
