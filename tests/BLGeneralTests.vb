@@ -52,4 +52,18 @@ Public Class BLGeneralTests
         Assert.Equal(10, objRegister.ValidLicensedEmployee)
     End Sub
 
+    <Fact>
+    Public Sub SerialKeyWrittenIntoTheSettingsStillGivesTheDemoLicense()
+        Dim DB As Microsoft.Practices.EnterpriseLibrary.Data.Database = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase()
+        Try
+            CalculateAttendanceFixture.Execute(DB, "INSERT INTO tb_GE_Setting (KeyName, Description, KeyValue) VALUES ('SerialKey', 'SerialKey', @KeyValue)", "@KeyValue", "anything")
+            CalculateAttendanceFixture.Execute(DB, "INSERT INTO tb_GE_Setting (KeyName, Description, KeyValue) VALUES ('ProcessorID', 'ProcessorID', @KeyValue)", "@KeyValue", "")
+            Dim objRegister As New BLGeneral.Register.Register("", "admin")
+            Assert.Equal(CommonInfo.EnumClass.LicenseStatus.DemoLicense, objRegister.LicenseStatus)
+            Assert.Equal(10, objRegister.ValidLicensedEmployee)
+        Finally
+            CalculateAttendanceFixture.Execute(DB, "DELETE FROM tb_GE_Setting WHERE KeyName IN (@SerialKey, @ProcessorID)", "@SerialKey", "SerialKey", "@ProcessorID", "ProcessorID")
+        End Try
+    End Sub
+
 End Class

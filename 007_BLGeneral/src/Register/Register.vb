@@ -3,7 +3,7 @@ Namespace Register
     ''' The installed licence. It is kept as application options (CustomerReferenceNo,
     ''' LicensedEmployee, LicensedDay, LicensedStatus, SerialKey, ServerName, ProcessorID), written
     ''' only by UpdateLicense with what the activation passed it. Without a stored serial key for
-    ''' this processor the program runs as a demo licence.
+    ''' this processor that passes the licence scheme's check the program runs as a demo licence.
     ''' </summary>
     Public Class Register
         ''' <summary>
@@ -22,14 +22,17 @@ Namespace Register
         End Sub
 
         ''' <summary>
-        ''' DemoLicense unless a serial key is stored for this processor. A stored licence with
+        ''' DemoLicense unless a serial key is stored for this processor and equals the key that the
+        ''' licence scheme (DACrypto.KeyGenerate, as the licence form stores it) builds from the stored
+        ''' reference number, processor and counts. That scheme is not part of this build: KeyGenerate
+        ''' throws, so every stored key is refused and the status stays DemoLicense. A stored licence with
         ''' LicensedDay 0 is UnlimitedDayLicense; with a number of days it is LimitedDayLicense
         ''' until the days used pass that number, and then DemoLicense again.
         ''' </summary>
         Public ReadOnly Property LicenseStatus() As CommonInfo.EnumClass.LicenseStatus
             Get
                 Dim strSerialKey As String = ReadOption("SerialKey")
-                If strSerialKey = "" OrElse ReadOption("ProcessorID") <> strProcessorID Then
+                If strSerialKey = "" OrElse ReadOption("ProcessorID") <> strProcessorID OrElse Not IsValidSerialKey(strSerialKey) Then
                     Return CommonInfo.EnumClass.LicenseStatus.DemoLicense
                 End If
                 Dim lngLicensedDay As Long = CLng(Val(ReadOption("LicensedDay")))
@@ -73,6 +76,20 @@ Namespace Register
                 objEventLogDAL.AddLog(CommonInfo.EnumClass.EventState.NormalLog, Date.Now, "frm_License", "Licence updated by UserID " & UserID & " for Customer Reference No " & objInfo.CustomerReferenceNo, "Saving SuccessFully")
             End If
             Return ReturnValue
+        End Function
+
+        ''' <summary>
+        ''' True when the stored key is the one the licence scheme builds from the stored licence;
+        ''' False when it differs or the scheme cannot build it.
+        ''' </summary>
+        Private Function IsValidSerialKey(ByVal SerialKey As String) As Boolean
+            Try
+                Dim strDay As String = Hex(CLng(Val(ReadOption("LicensedDay"))))
+                Dim strEmployee As String = Hex(CLng(Val(ReadOption("LicensedEmployee"))))
+                Return SerialKey = New Operational.Cryptography.DACrypto().KeyGenerate(ReadOption("CustomerReferenceNo") & strProcessorID & strDay & strEmployee & "-" & strDay & "-" & strEmployee)
+            Catch ex As Exception
+                Return False
+            End Try
         End Function
 
         ''' <summary>
