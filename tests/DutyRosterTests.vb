@@ -48,6 +48,30 @@ Public Class DutyRosterTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub HolidayIsSavedByCtrlSAndAnUnsavedOneIsOfferedOnClose()
+        Dim objGazettes As New BLTimeAttendance.EmployeePolicy.Gazettes
+        Using objAnswerer As New MessageBoxAnswerer
+            Using frmHoliday As New WinUI.frm_TA_HolidaySetup
+                frmHoliday.Show()
+                Dim txtDescription As TextBox = Find(Of TextBox)(frmHoliday, "txtDescription")
+                Find(Of DateTimePicker)(frmHoliday, "tdbGDate").Value = New Date(2035, 12, 25)
+                txtDescription.Text = "Christmas"
+                GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txtDescription, New Object() {New KeyPressEventArgs(ChrW(19))})
+                Assert.Equal("Save Successfully", objAnswerer.Messages.Last())
+                Find(Of DateTimePicker)(frmHoliday, "tdbGDate").Value = New Date(2035, 12, 26)
+                txtDescription.Text = "Boxing Day"
+                frmHoliday.Close()
+                Assert.Equal({"Save Successfully", "Do you want to save the Changes?", "Save Successfully"}, objAnswerer.Messages.ToArray())
+            End Using
+        End Using
+        Dim dtHoliday As DataTable = objGazettes.Retrieve_GDate(New CommonInfo.TimeAttendance.GazettesInfo, 2035)
+        Assert.Equal({"Christmas", "Boxing Day"}, dtHoliday.Rows.Cast(Of DataRow).Where(Function(drHoliday) CDate(drHoliday("GDate")).Month = 12).Select(Function(drHoliday) CStr(drHoliday("Description"))).ToArray())
+        For Each intDay As Integer In {25, 26}
+            objGazettes.Delete_GDate(New CommonInfo.TimeAttendance.GazettesInfo With {.GDate = New Date(2035, 12, intDay)})
+        Next
+    End Sub
+
     ''' <summary>
     ''' Two employees on one shift, Monday 5 to Sunday 11 March 2035, Wednesday a holiday and the
     ''' seed company off on Saturday and Sunday. Only the first has the leave in his leave policy.

@@ -91,6 +91,42 @@ Public Class AttendanceEditorTests
         Assert.Equal(0, objManualAttendance.GetPressTimeReportTitle(GRID_ID).Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub ClickedPressTimeIsShownInThePicker()
+        FormDriver.SetSubMainField("Global_UserID", "admin")
+        Using frmAdd As New WinUI.frm_TA_AddPressTime
+            frmAdd.EmpID = strEmpCri
+            frmAdd.PressDate = Monday
+            frmAdd.Show()
+            Dim dtpPressTime As DateTimePicker = Find(Of DateTimePicker)(frmAdd, "dtpPressTime")
+            For Each dtmPress As Date In New Date() {New Date(2031, 6, 2, 9, 5, 0), New Date(2031, 6, 2, 18, 10, 0)}
+                dtpPressTime.Value = dtmPress
+                Find(Of Button)(frmAdd, "btnAddPressTime").PerformClick()
+            Next
+            ' As under Mono's mouse: CellClick comes before the clicked row is selected.
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                .Invoke(Find(Of DataGridView)(frmAdd, "dgPressTimeList"), New Object() {New DataGridViewCellEventArgs(0, 1)})
+            Assert.Equal(New Date(2031, 6, 2, 18, 10, 0), dtpPressTime.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AllLogViewShowsTheInitialOfEachPunch()
+        FormDriver.SetSubMainField("Global_UserID", "admin")
+        FormDriver.SetSubMainField("Global_UserLevel", "Administrator")
+        objManualAttendance.EmployeeLogSave(EmployeeID, New Date(2031, 6, 2, 9, 5, 0), 1)
+        Using frmEditor As New WinUI.frm_TA_ManualAttandance
+            frmEditor.Show()
+            Find(Of TreeView)(frmEditor, "tvLocation").Nodes.Find("E" & EmployeeID, True)(0).Checked = True
+            Find(Of DateTimePicker)(frmEditor, "dtpFromDate").Value = Monday
+            Find(Of DateTimePicker)(frmEditor, "dtpToDate").Value = Monday
+            Find(Of RadioButton)(frmEditor, "rdoAllLog").Checked = True
+            Find(Of ToolStripButton)(frmEditor, "tspView").PerformClick()
+            Dim grdLog As DataGridView = Find(Of DataGridView)(frmEditor, "grdLog")
+            Assert.Equal("ED1", CStr(grdLog.Rows(0).Cells("EmployeeCode").Value))
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>

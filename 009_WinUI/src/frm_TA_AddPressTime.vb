@@ -151,6 +151,8 @@ Public Class frm_TA_AddPressTime
     End Sub
 
     Private Sub dgPressTimeList_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgPressTimeList.CellClick
+        ' Mono raises CellClick before it selects the clicked row.
+        If e.RowIndex >= 0 Then dgPressTimeList.Rows(e.RowIndex).Selected = True
         DisplayPressTime()
 
     End Sub
@@ -175,7 +177,7 @@ Public Class frm_TA_AddPressTime
     Private Sub DisplayPressTime()
         If Not dgPressTimeList.SelectedRows(0) Is Nothing Then
 
-            dtpPressTime.Text = CType(dgPressTimeList.Item(0, dgPressTimeList.SelectedRows(0).Index).Value, Date).ToString
+            dtpPressTime.Value = CType(dgPressTimeList.Item(0, dgPressTimeList.SelectedRows(0).Index).Value, Date)
             If dgPressTimeList.Item(1, dgPressTimeList.SelectedRows(0).Index).Value = "In" Then
                 Me.RadIn.Checked = True : Me.RadOut.Checked = False
             Else

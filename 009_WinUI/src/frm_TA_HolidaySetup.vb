@@ -47,6 +47,7 @@ Public Class frm_TA_HolidaySetup
         Refresh_grdYears()
         ' No year has been clicked yet, so SelectedYear is still 0 here.
         Call RefreshGrid(SelectedYear)
+        AddEventHandalers(Me)
         ' Cleared after loading so that filling the controls does not count as an unsaved change.
         IsSaveConfirm = False
     End Sub

@@ -202,7 +202,7 @@ Public Class frm_TA_ManualAttandance
 
     ''' <summary>
     ''' Reads the punches of EmpCri from FromDate to ToDate in the chosen layout. The all-log layout
-    ''' gets the day of each punch and the employee's name from the tree.
+    ''' gets the day of each punch, the employee's name from the tree and the employee's initial.
     ''' </summary>
     Private Sub LoadLog()
         Me.Cursor = Cursors.WaitCursor
@@ -225,6 +225,7 @@ Public Class frm_TA_ManualAttandance
                 drLog("DateField") = CDate(drLog("Press_Time")).Date
                 Dim tnEmployee() As TreeNode = tvLocation.Nodes.Find("E" & drLog("EmployeeID").ToString, True)
                 If tnEmployee.Length > 0 Then drLog("EmployeeName") = tnEmployee(0).Text
+                drLog("EmployeeCode") = objEmployee.GetEmployeebyID(CInt(drLog("EmployeeID"))).Rows(0)("EmployeeCode")
             Next
         End If
         dtLog.AcceptChanges()
