@@ -113,7 +113,7 @@ Public Class ReportTests1
     End Function
 
     ''' <summary>The values of every grid the viewer shows.</summary>
-    Private Shared Function ShownValues(ByVal ctlParent As Control) As IEnumerable(Of Object)
+    Friend Shared Function ShownValues(ByVal ctlParent As Control) As IEnumerable(Of Object)
         Return ctlParent.Controls.Cast(Of Control).SelectMany(Function(ctl) If(TypeOf ctl Is DataGridView, _
             CType(CType(ctl, DataGridView).DataSource, DataTable).Rows.Cast(Of DataRow).SelectMany(Function(dr) dr.ItemArray), ShownValues(ctl)))
     End Function

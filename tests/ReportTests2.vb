@@ -40,7 +40,13 @@ Public Class ReportTests2
     Public Sub DetailSummaryAndValueFormsShowTheCalculatedDays()
         Assert.Equal(4, ViewReport(New WinUI.frm_TA_RptAttendanceDetailReport).Rows.Count)
         Assert.Equal(90.0, CDbl(ViewReport(New WinUI.frm_TA_RptAttendanceSummaryReport).Rows(0)("OT_Min")))
-        Assert.Equal(1.0, CDbl(ViewReport(New WinUI.frm_TA_RptAttendanceValueByEmployee).Rows(2)("Absent")))
+        Dim frmValue As New WinUI.frm_TA_RptAttendanceValueByEmployee
+        Dim lstShown As New List(Of Object)
+        AddHandler frmValue.FormClosing, Sub() lstShown.AddRange(ReportTests1.ShownValues(frmValue))
+        Assert.Equal(1.0, CDbl(ViewReport(frmValue).Rows(2)("Absent")))
+        ' The shift's formula columns (late 12, OT 90 minutes) show in the viewer.
+        Assert.Contains(12.0, lstShown)
+        Assert.Contains(90.0, lstShown)
     End Sub
 
     <Fact>

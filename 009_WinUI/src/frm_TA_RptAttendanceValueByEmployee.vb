@@ -15,7 +15,17 @@ Public Class frm_TA_RptAttendanceValueByEmployee
         dtTmp = objCalculate.GetAttendanceReportByEmployee(dtpFromDate.Value.Date, dtpToDate.Value.Date, EmpCri)
 
         If dtTmp.Rows.Count > 0 Then
-            RptViewer.LocalReport.ReportEmbeddedResource = "WinUI.AttendanceValueReport.rdlc"
+            Dim xReport As XDocument = XDocument.Load(Me.GetType.Assembly.GetManifestResourceStream("WinUI.AttendanceValueReport.rdlc"))
+            Dim xNs As XNamespace = xReport.Root.Name.Namespace
+            ' One field and table column per formula column (those after the days' 16 columns and the formulas' EmployeeID and CalculatedDate).
+            For Each dcFormula As DataColumn In dtTmp.Columns.Cast(Of DataColumn).Skip(18)
+                Dim strName As String = System.Text.RegularExpressions.Regex.Replace(dcFormula.ColumnName, "\W", "_")
+                xReport.Descendants(xNs + "Fields").First.Add(New XElement(xNs + "Field", New XAttribute("Name", strName), New XElement(xNs + "DataField", dcFormula.ColumnName)))
+                xReport.Descendants(xNs + "TableColumns").First.Add(New XElement(xNs + "TableColumn", New XElement(xNs + "Width", "1in")))
+                xReport.Descendants(xNs + "TableCells").First.Add(New XElement(xNs + "TableCell", New XElement(xNs + "ReportItems", New XElement(xNs + "Textbox", New XAttribute("Name", "h" & strName), New XElement(xNs + "Value", dcFormula.ColumnName)))))
+                xReport.Descendants(xNs + "TableCells").Last.Add(New XElement(xNs + "TableCell", New XElement(xNs + "ReportItems", New XElement(xNs + "Textbox", New XAttribute("Name", strName), New XElement(xNs + "Value", "=Fields!" & strName & ".Value")))))
+            Next
+            RptViewer.LocalReport.LoadReportDefinition(New IO.StringReader(xReport.ToString))
             RptViewer.LocalReport.DataSources.Clear()
             RptViewer.LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource("dsAttendance_dtAttendance", dtTmp))
             RptViewer.RefreshReport()

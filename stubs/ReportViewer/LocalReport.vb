@@ -1,13 +1,15 @@
 ' Stand-in for Microsoft Report Viewer (Microsoft.Reporting.WinForms): LocalReport, a report that
-' is processed on this computer from a report definition (.rdlc) embedded in the program.
+' is processed on this computer from a report definition (.rdlc) embedded in the program or loaded
+' by LoadReportDefinition.
 ' Of the definition it reads the data sets and their fields (<DataSets>/<DataSet>/<Fields>).
 
 ''' <summary>
-''' A local report: the .rdlc named by ReportEmbeddedResource and the data sources that fill its
-''' data sets.
+''' A local report: the .rdlc named by ReportEmbeddedResource (or the definition loaded in its
+''' place) and the data sources that fill its data sets.
 ''' </summary>
 Public Class LocalReport
     Private strReportEmbeddedResource As String = ""
+    Private strReportDefinition As String
     Private objResourceAssembly As Assembly
     Private ReadOnly objDataSources As New ReportDataSourceCollection
 
@@ -26,6 +28,11 @@ Public Class LocalReport
         End Set
     End Property
 
+    ''' <summary>Loads a report definition (the text of an .rdlc), used in place of ReportEmbeddedResource.</summary>
+    Public Sub LoadReportDefinition(ByVal report As TextReader)
+        strReportDefinition = report.ReadToEnd()
+    End Sub
+
     Public ReadOnly Property DataSources() As ReportDataSourceCollection
         Get
             Return objDataSources
@@ -42,20 +49,20 @@ Public Class LocalReport
         Dim objDocument As XDocument
         Dim objStream As Stream = Nothing
 
-        If strReportEmbeddedResource = "" Then
+        If strReportEmbeddedResource = "" AndAlso strReportDefinition Is Nothing Then
             Throw New LocalProcessingException("The report definition for report '' has not been specified.")
         End If
-        If objResourceAssembly IsNot Nothing Then
+        If objResourceAssembly IsNot Nothing AndAlso strReportDefinition Is Nothing Then
             objStream = objResourceAssembly.GetManifestResourceStream(strReportEmbeddedResource)
         End If
-        If objStream Is Nothing Then
+        If objStream Is Nothing AndAlso strReportDefinition Is Nothing Then
             Throw New LocalProcessingException("The report definition for report '" & strReportEmbeddedResource & "' has not been specified: the assembly " & _
                 If(objResourceAssembly Is Nothing, "", objResourceAssembly.GetName().Name) & " has no embedded resource of that name.")
         End If
 
         Using objStream
             Try
-                objDocument = XDocument.Load(objStream)
+                objDocument = If(objStream Is Nothing, XDocument.Parse(strReportDefinition), XDocument.Load(objStream))
             Catch ex As Xml.XmlException
                 Throw New LocalProcessingException("The definition of the report '" & strReportEmbeddedResource & "' is invalid. " & ex.Message)
             End Try
