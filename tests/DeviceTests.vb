@@ -141,6 +141,27 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub TimeRecorderUtilitiesShowsAChosenMachinesOwnPort()
+        Dim frmUtilities As New WinUI.frm_IO_TimeRecorderUtilities
+        Dim strIP As String = "127.17.3." & New Random().Next(1, 250)
+        Using objAnswerer As New MessageBoxAnswerer
+            frmUtilities.Show()
+            FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnNew").PerformClick()
+            FormDriver.Find(Of RadioButton)(frmUtilities, "rbtTCPIP").Checked = True
+            FormDriver.Find(Of TextBox)(frmUtilities, "txtDescription").Text = "Side Gate"
+            FormDriver.Find(Of TextBox)(frmUtilities, "txtIPadd").Text = strIP
+            FormDriver.Find(Of TextBox)(frmUtilities, "txtPort").Text = "4371"
+            FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnSave").PerformClick()
+            Dim intMachineID As Integer = Scalar("SELECT MAX(MachineID) FROM tb_IO_FPMachine")
+            FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnNew").PerformClick()
+            ClickMachine(frmUtilities, intMachineID)
+            Assert.Equal("4371", FormDriver.Find(Of TextBox)(frmUtilities, "txtPort").Text)
+            frmUtilities.Close()
+            Call New BLDevice.DeviceSetup().DeleteMachineSetup(intMachineID)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TimeRecorderUtilitiesImportSavesTheDevicesPunchesOnce()
         Dim intEnrollA, intEnrollB As Integer
         Dim intEmployeeA As Integer = NewEmployee("Device Punch A", intEnrollA)

@@ -161,13 +161,13 @@ Public Class frm_IO_TimeRecorderUtilities
             ConType = 1
             rbtCom.Checked = True
         Else
-            ' Setting rbtTCPIP.Checked below raises rbtTCPIP_CheckedChanged if the option was not
-            ' already checked. That handler calls TCPIOGroup again, which rewrites the port box.
+            ' rbtTCPIP is checked before the stored address and port are shown: checking it raises
+            ' rbtTCPIP_CheckedChanged, whose TCPIOGroup resets the port box to 4370.
             TCPIOGroup()
+            rbtTCPIP.Checked = True
             txtIPadd.Text = DataGridView1.CurrentRow.Cells("IPAddress").Value
             txtPort.Text = DataGridView1.CurrentRow.Cells("Port").Value
             ConType = 2
-            rbtTCPIP.Checked = True
         End If
     End Sub
 
