@@ -120,14 +120,18 @@ Public Class DeviceTests
             FormDriver.Find(Of RadioButton)(frmUtilities, "rbtTCPIP").Checked = True
             FormDriver.Find(Of TextBox)(frmUtilities, "txtDescription").Text = "Gate"
             FormDriver.Find(Of TextBox)(frmUtilities, "txtIPadd").Text = strIP
+            FormDriver.Find(Of TextBox)(frmUtilities, "txtPort").Text = "4371"
             FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnSave").PerformClick()
             Dim intMachineID As Integer = Scalar("SELECT MAX(MachineID) FROM tb_IO_FPMachine")
             Dim dtMachine As DataTable = New BLDevice.DeviceSetup().GetTimeRecorderList()
             dtMachine.DefaultView.RowFilter = "MachineID = " & intMachineID
-            Assert.Equal("Gate 2 4370 " & strIP, String.Join(" ", dtMachine.DefaultView(0)("Description"), dtMachine.DefaultView(0)("ConnectionType"), dtMachine.DefaultView(0)("Port"), dtMachine.DefaultView(0)("IPAddress")))
+            Assert.Equal("Gate 2 4371 " & strIP, String.Join(" ", dtMachine.DefaultView(0)("Description"), dtMachine.DefaultView(0)("ConnectionType"), dtMachine.DefaultView(0)("Port"), dtMachine.DefaultView(0)("IPAddress")))
 
+            ' Chosen after New, the machine shows its own address and port.
+            FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnNew").PerformClick()
             ClickMachine(frmUtilities, intMachineID)
             Assert.Equal(strIP, FormDriver.Find(Of TextBox)(frmUtilities, "txtIPadd").Text)
+            Assert.Equal("4371", FormDriver.Find(Of TextBox)(frmUtilities, "txtPort").Text)
             FormDriver.Find(Of TextBox)(frmUtilities, "txtDescription").Text = "Back Gate"
             FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnSave").PerformClick()
             Assert.Equal(1, Scalar("SELECT COUNT(*) FROM tb_IO_FPMachine WHERE MachineID = @p0 AND Description = 'Back Gate'", intMachineID))
@@ -137,27 +141,6 @@ Public Class DeviceTests
             Assert.Equal(0, Scalar("SELECT COUNT(*) FROM tb_IO_FPMachine WHERE MachineID = @p0", intMachineID))
             Assert.Equal({"Save Successful", "Save Successful", "Sure you want to delete this record !  ", "Delete Successful"}, objAnswerer.Messages.ToArray())
             frmUtilities.Close()
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub TimeRecorderUtilitiesShowsAChosenMachinesOwnPort()
-        Dim frmUtilities As New WinUI.frm_IO_TimeRecorderUtilities
-        Dim strIP As String = "127.17.3." & New Random().Next(1, 250)
-        Using objAnswerer As New MessageBoxAnswerer
-            frmUtilities.Show()
-            FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnNew").PerformClick()
-            FormDriver.Find(Of RadioButton)(frmUtilities, "rbtTCPIP").Checked = True
-            FormDriver.Find(Of TextBox)(frmUtilities, "txtDescription").Text = "Side Gate"
-            FormDriver.Find(Of TextBox)(frmUtilities, "txtIPadd").Text = strIP
-            FormDriver.Find(Of TextBox)(frmUtilities, "txtPort").Text = "4371"
-            FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnSave").PerformClick()
-            Dim intMachineID As Integer = Scalar("SELECT MAX(MachineID) FROM tb_IO_FPMachine")
-            FormDriver.Find(Of ToolStripButton)(frmUtilities, "btnNew").PerformClick()
-            ClickMachine(frmUtilities, intMachineID)
-            Assert.Equal("4371", FormDriver.Find(Of TextBox)(frmUtilities, "txtPort").Text)
-            frmUtilities.Close()
-            Call New BLDevice.DeviceSetup().DeleteMachineSetup(intMachineID)
         End Using
     End Sub
 
