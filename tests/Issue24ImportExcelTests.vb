@@ -30,6 +30,8 @@ Public Class Issue24ImportExcelTests
         frmImport.Show()
         ' The file's name typed into the open dialog and Open pressed.
         Dim ofdExcel As OpenFileDialog = CType(frmImport.GetType().GetProperty("ofdExcel", ANY_MEMBER).GetValue(frmImport), OpenFileDialog)
+        ' Mono's dialog starts on ~/Desktop and stops on a message box where that folder is missing.
+        ofdExcel.InitialDirectory = IO.Path.GetTempPath()
         Using tmrDialog As New Timer With {.Interval = 100}
             AddHandler tmrDialog.Tick, Sub()
                                            If Not CType(GetType(CommonDialog).GetField("form", ANY_MEMBER).GetValue(ofdExcel), Form).Visible Then Exit Sub
