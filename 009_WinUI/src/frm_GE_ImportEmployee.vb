@@ -215,11 +215,23 @@ Public Class frm_GE_ImportEmployee
             ' Every column's row 0 cell becomes a field selector, including the padding columns.
             grdEmployee(i, 0) = cbo
         Next
+        ' Under Mono the replaced cell (0, 0) stays in SelectedCells with a column index past the
+        ' last column, and Paste would write into it; clearing the selection drops it.
+        grdEmployee.ClearSelection()
 
         ' Validate and Import stay disabled from form load until a sheet has been loaded.
         tspValidate.Enabled = True
         tspSave.Enabled = True
 
+    End Sub
+    Private Sub grdEmployee_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdEmployee.CellEndEdit
+        ' Under Mono a row-0 list cell keeps the chosen entry's shown Description as its Value;
+        ' the checks and the import compare row 0 with the Name, so the Name is put in its place.
+        If e.RowIndex = 0 Then
+            For Each drField As DataRow In CType(grdEmployee(e.ColumnIndex, 0), DataGridViewComboBoxCell).DataSource.Rows
+                If drField("Description").Equals(grdEmployee(e.ColumnIndex, 0).Value) Then grdEmployee(e.ColumnIndex, 0).Value = drField("Name")
+            Next
+        End If
     End Sub
     Private Sub tspCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspCopy.Click
         ' The copied value is kept in strCellContent until the next copy; Paste writes it into
@@ -328,27 +340,25 @@ Public Class frm_GE_ImportEmployee
         ' Starts at 1 to skip the mapping row and stops one short of the end, because with the
         ' default AllowUserToAddRows setting the grid's last row is the new-entry row.
         For r As Integer = 1 To grdEmployee.Rows.Count - 2
-            If Not IsDBNull(grdEmployee.Rows(r).Cells(codePos).Value) Then
-                If grdEmployee.Rows(r).Cells(codePos).Value = "" Then
-                    MsgBox("Employee Initial must be filled.", MsgBoxStyle.Critical, "NorlaRen")
-                    strError = "ERR"
-                    Exit For
-                Else
-                    If dtEmp.Rows.Count > 0 Then
-                        ' Compares only with employees already stored. Red marks duplicates or a
-                        ' non-numeric enrolment number; blue marks values not found in the
-                        ' reference data.
-                        dtEmp.DefaultView.RowFilter = "EmployeeCode='" & grdEmployee.Rows(r).Cells(codePos).Value & "'"
-                        If dtEmp.DefaultView.Count > 0 Then
-                            grdEmployee.Rows(r).Cells(codePos).Style.ForeColor = Color.Red
-                            grdEmployee.Rows(r).Cells(codePos).ToolTipText = "Duplicate Employee Initial"
-                            strError = "ERR"
-                        Else
-                            grdEmployee.Rows(r).Cells(codePos).Style.ForeColor = Color.Black
-                            grdEmployee.Rows(r).Cells(codePos).ToolTipText = ""
-                        End If
-                        dtEmp.DefaultView.RowFilter = Nothing
+            If grdEmployee.Rows(r).Cells(codePos).Value.ToString = "" Then
+                MsgBox("Employee Initial must be filled.", MsgBoxStyle.Critical, "NorlaRen")
+                strError = "ERR"
+                Exit For
+            Else
+                If dtEmp.Rows.Count > 0 Then
+                    ' Compares only with employees already stored. Red marks duplicates or a
+                    ' non-numeric enrolment number; blue marks values not found in the
+                    ' reference data.
+                    dtEmp.DefaultView.RowFilter = "EmployeeCode='" & grdEmployee.Rows(r).Cells(codePos).Value & "'"
+                    If dtEmp.DefaultView.Count > 0 Then
+                        grdEmployee.Rows(r).Cells(codePos).Style.ForeColor = Color.Red
+                        grdEmployee.Rows(r).Cells(codePos).ToolTipText = "Duplicate Employee Initial"
+                        strError = "ERR"
+                    Else
+                        grdEmployee.Rows(r).Cells(codePos).Style.ForeColor = Color.Black
+                        grdEmployee.Rows(r).Cells(codePos).ToolTipText = ""
                     End If
+                    dtEmp.DefaultView.RowFilter = Nothing
                 End If
             End If
         Next
