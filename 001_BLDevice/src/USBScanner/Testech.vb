@@ -450,6 +450,8 @@ Public Class Testech
                     Application.DoEvents()
                     Continue While
 
+                Case Else
+                    Application.DoEvents()
 
             End Select
 
@@ -523,6 +525,21 @@ Public Class Testech
 
         Catch ex As Excep
             IsExisted = True
+            Return IsExisted
+        End Try
+    End Function
+    Private Function Check_Finish_Template(ByVal feat() As Byte) As Boolean
+        Try
+            For Each row As DataRow In Me.TemplateTable.Rows
+                Tempfea = CType(row("Template"), Byte())
+                If CompareFt9052vs9052(feat(1), Tempfea(1)) > 0 Then
+                    RaiseEvent DisplayMessage("This finger is already enrolled.!")
+                    Return True
+                End If
+            Next
+            Return False
+        Catch ex As Excep
+            Return True
         End Try
     End Function
     Private Function Check_Identified_Finger(ByVal identify_img() As Byte) As Long
@@ -625,10 +642,9 @@ Public Class Testech
             ReDim g_feat_1(const_feat_len)
             ReDim g_feat_2(const_feat_len)
             ReDim g_feat_3(const_feat_len)
-            ' This replaces the shared table, so the duplicate check below compares only against
-            ' this employee's templates. Identification then also matches only against these rows
-            ' until the table is loaded again.
-            Me.TemplateTable = objTestech.GetEnrolledData(EmployeeID)
+            ' This reloads the shared table with every stored template, so the duplicate check
+            ' below compares against all employees' templates.
+            Me.TemplateTable = objTestech.LoadTemplateTable()
             g_img_1 = wf_Capture(bln, "First Time")
             RaiseEvent PressEnrollFinger(1, bln)
             ' PressEnrollFinger is raised for each of the three scans with its step number and
@@ -662,7 +678,7 @@ Public Class Testech
             End Select
             ' The combined template is saved only when no stored template matches it. A save that
             ' returns False ends enrollment without raising EnrollResult(True).
-            If Not Check_Finish_Finger(g_feat_result) Then
+            If Not Check_Finish_Template(g_feat_result) Then
                 'Save 
                 If objTestech.Save(EmployeeID, FingerIndex, g_feat_result) = False Then
                     Throw New Excep("")
@@ -687,6 +703,7 @@ Public Class Testech
             gf_make_bitbmap_file_infor()
             _StartIdentification = True
             FPIdentifying()
+            Return True
         Catch ex As Excep
 
             RaiseEvent DisplayMessage(ex.Message)
