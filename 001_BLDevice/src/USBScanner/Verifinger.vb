@@ -198,6 +198,7 @@ Namespace USBScanner
             m_EmployeeID = EmployeeID
             m_FingerIndex = FingerIndex
             Clear()
+            Return True
         End Function
 
         Private Sub Clear()
@@ -255,7 +256,12 @@ Namespace USBScanner
         Private Sub scanner_ImageScanned(sender As Object, ea As FPScannerImageScannedEventArgs)
             Dim scanner As FPScanner = DirectCast(sender, FPScanner)
 
-            OnImage(DirectCast(ea.Image.Clone(), NGrayscaleImage), String.Format("Image scanned from scanner {0}", scanner.ID))
+            Dim scannedImg As NGrayscaleImage = DirectCast(ea.Image.Clone(), NGrayscaleImage)
+            Try
+                OnImage(scannedImg, String.Format("Image scanned from scanner {0}", scanner.ID))
+            Finally
+                scannedImg.Dispose()
+            End Try
         End Sub
 
 #End Region
@@ -278,6 +284,8 @@ Namespace USBScanner
                     Dim displayMessageTmp As String = String.Format("Extraction error: {0}", ex.Message)
                     RaiseEvent DisplayMessage(displayMessageTmp)
                     Exit Sub
+                Finally
+                    tmpImg.Dispose()
                 End Try
                 sw.Stop()
                 Dim record As NFRecord
@@ -323,6 +331,8 @@ Namespace USBScanner
                     Dim displayMessageTmp As String = String.Format("Extraction error: {0}", ex.Message)
                     RaiseEvent DisplayMessage(displayMessageTmp)
                     Exit Sub
+                Finally
+                    tmpImg.Dispose()
                 End Try
                 sw.Stop()
                 Dim record As NFRecord
@@ -383,10 +393,11 @@ Namespace USBScanner
                     End If
 
                     m_template = templateBuffer
-                    ' If Save returns False, an exception is thrown out of this handler and
+                    ' If Save returns False, EnrollResult(False) is raised and
                     ' EnrollResult(True) is not raised.
                     If Not objVerifinger.Save(m_EmployeeID, m_FingerIndex, templateBuffer) Then
-                        Throw New Exception("")
+                        RaiseEvent EnrollResult(False)
+                        Exit Sub
                     End If
                     RaiseEvent EnrollResult(True)
                 Else

@@ -1,11 +1,11 @@
 ' Stand-in for the Neurotec VeriFinger SDK for .NET: Neurotec.Images.NGrayscaleImage.
-' An 8-bit grey image as the stand-in scanner delivers it. Callers only clone it; the pixels are
-' read by the stand-in extractor.
+' An 8-bit grey image as the stand-in scanner delivers it. Callers clone and dispose it; the pixels
+' are read by the stand-in extractor.
 
 Namespace Images
 
     Public Class NGrayscaleImage
-        Implements ICloneable
+        Implements ICloneable, IDisposable
 
         Private ReadOnly intWidth As Integer
         Private ReadOnly intHeight As Integer
@@ -40,6 +40,10 @@ Namespace Images
         Public Function Clone() As Object Implements ICloneable.Clone
             Return New NGrayscaleImage(intWidth, intHeight, DirectCast(arrPixels.Clone(), Byte()))
         End Function
+
+        ''' <summary>The pixels are managed memory here, so there is nothing to release.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
     End Class
 
