@@ -59,6 +59,7 @@ Partial Public Class CalculateAttendance
                     dr = tbReport.NewRow
                     Dim tbTemp = New DataTable
                     LeaveOffDay = 0
+                    Time = ""
                     ' Uses the index i, which carries over between dates for the same employee.
                     ' The filtered rows must be sorted by CalculatedDate and fall within
                     ' FromDate..ToDate, or this loop stops early and later dates get zeros.
