@@ -161,12 +161,14 @@ Namespace CalculateAttendance
                         For Each drBreakTime As DataRow In dtBreakTime.DefaultView.ToTable.Rows
                             ' Break times earlier in the day than DutyIn fall after midnight. With
                             ' DutyIn 22:00, a 02:00 break lands on ShiftDate plus one day.
-                            If CDate(drBreakTime("BreakOut")).TimeOfDay < drDutyRoster("DutyIn").TimeOfDay Then
+                            If IsDBNull(drBreakTime("BreakOut")) Then
+                            ElseIf CDate(drBreakTime("BreakOut")).TimeOfDay < drDutyRoster("DutyIn").TimeOfDay Then
                                 drBreakTime("BreakOut") = drDutyRoster("ShiftDate").AddDays(1).Add(CDate(drBreakTime("BreakOut")).TimeOfDay)
                             Else
                                 drBreakTime("BreakOut") = drDutyRoster("ShiftDate").Add(CDate(drBreakTime("BreakOut")).TimeOfDay)
                             End If
-                            If CDate(drBreakTime("BreakIn")).TimeOfDay < drDutyRoster("DutyIn").TimeOfDay Then
+                            If IsDBNull(drBreakTime("BreakIn")) Then
+                            ElseIf CDate(drBreakTime("BreakIn")).TimeOfDay < drDutyRoster("DutyIn").TimeOfDay Then
                                 drBreakTime("BreakIn") = drDutyRoster("ShiftDate").AddDays(1).Add(CDate(drBreakTime("BreakIn")).TimeOfDay)
                             Else
                                 drBreakTime("BreakIn") = drDutyRoster("ShiftDate").Add(CDate(drBreakTime("BreakIn")).TimeOfDay)
@@ -212,8 +214,6 @@ Namespace CalculateAttendance
                     ' this shift.
                     While mLogIndex < mLogs.Rows.Count AndAlso mLogs.Rows(mLogIndex)("Press_Time") < drDutyRoster("NextDutyIn")
 
-                        mLogged = True
-
                         If isInOutMode Then
                             ' An out-punch before DutyIn is a leftover from the previous shift and
                             ' is skipped.
@@ -242,6 +242,8 @@ Namespace CalculateAttendance
                                 inTime = mLogs.Rows(mLogIndex)("Press_Time")
                             End If
                         End If
+
+                        mLogged = True
 
                         mLeavedayCount = drDutyRoster("LeaveDay")
 
@@ -317,9 +319,9 @@ Namespace CalculateAttendance
                         mLogIndex = mLogIndex + 1
                     End While
 
-                    ' An in-punch with no matching out still gets a row, with no OutTime or
-                    ' WorkingHours. Its day counts come from the last loop pass.
-                    If inTime.HasValue Then
+                    ' A punch with no matching pair still gets a row, with no WorkingHours and
+                    ' only the time it has. Its day counts come from the last loop pass.
+                    If inTime.HasValue Or outTime.HasValue Then
                         Dim dr As DataRow
                         dr = dtWorkingHour.NewRow
                         dr("Date") = Format(drDutyRoster("ShiftDate"), DateFormat)
@@ -341,7 +343,8 @@ Namespace CalculateAttendance
                         If (mLeavedayCount + mOffdayCount < 1) And (mLeavedayCount + mOffdayCount > 0) Then
                             dr("IntendedHours") = intendedHour \ 2
                         End If
-                        dr("InTime") = Format(inTime, TimeFormat)
+                        If inTime.HasValue Then dr("InTime") = Format(inTime, TimeFormat)
+                        If outTime.HasValue Then dr("OutTime") = Format(outTime, TimeFormat)
                         dr("AttendanceDay") = attendanceDay
                         dr("AbsentDay") = absentDay
                         dr("OffDay") = mOffdayCount
@@ -349,6 +352,7 @@ Namespace CalculateAttendance
 
                         dtWorkingHour.Rows.Add(dr)
                         inTime = Nothing
+                        outTime = Nothing
 
                     End If
 
