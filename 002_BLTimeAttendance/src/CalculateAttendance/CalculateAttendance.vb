@@ -124,6 +124,11 @@ Namespace CalculateAttendance
                         If row("MaxValue") > 0 And Value > row("MaxValue") Then
                             Value = IIf(IsDBNull(row("MaxReturnValue")), 0, row("MaxReturnValue"))
                         End If
+
+                        ' The rounded blocks go back into minutes, so 3 blocks of 30 give 90.
+                        If row("RoundType") <> 3 And row("RoundValue") > 0 Then
+                            Value = Value * row("RoundValue")
+                        End If
                     End If
 
                     ' Unit 1 turns minutes into hours, so 90 becomes 1.5. Unit 2 records only
@@ -258,6 +263,10 @@ Namespace CalculateAttendance
                     ' that is null.
                     If row("MaxValue") > 0 And Value > row("MaxValue") Then
                         Value = IIf(IsDBNull(row("MaxReturnValue")), 0, row("MaxReturnValue"))
+                    End If
+
+                    If row("RoundType") <> 3 And row("RoundValue") > 0 Then
+                        Value = Value * row("RoundValue")
                     End If
 
                     If row("Unit") = 1 Then
