@@ -203,7 +203,7 @@ Partial Public Class CalculateAttendance
                         objDataRow("WorkingHour") = dblEarlyOT - dblWorkingHour
                     End If
 
-                    objDataRow("DutyTime") = DutyTime
+                    If dblAttOffDayLeaveDay < 1 Then objDataRow("DutyTime") = DutyTime
                     objTableEmp.Rows.Add(objDataRow)
                     ' Whole-day steps cover FromDate to ToDate inclusive. If FromDate is after
                     ' ToDate, no days are produced.
