@@ -139,7 +139,7 @@ Public Class DutyRoster
             Index = i
             dtReportByEmployee.DefaultView.RowFilter = Nothing
             ' Each CriEmp entry goes into the filter as a number, and row 0 is read right after.
-            ' Every listed employee therefore needs at least one row in the report.
+            ' An employee with no rows in the range gets no row in the report.
             dtReportByEmployee.DefaultView.RowFilter = "EmployeeID = " & EmpArr(Row)
             ' An employee without roster rows gets no calendar, as in MakeTimeSheetReportByEmployee.
             If dtReportByEmployee.DefaultView.Count = 0 Then Continue For
@@ -222,7 +222,7 @@ Public Class DutyRoster
                 strRow = ""
                 ' The last day of a month closes the open week, so no row holds days from two
                 ' months.
-                If Date.DaysInMonth(Year(MonthStart), Month(MonthStart)) = MonthStart.Day Then
+                If Date.DaysInMonth(Year(MonthStart), Month(MonthStart)) = MonthStart.Day AndAlso Microsoft.VisualBasic.Weekday(MonthStart) <> 1 Then
                     If Not drnew Is Nothing Then
                         dtReport.Rows.Add(drnew)
                         drnew = dtReport.NewRow()
@@ -415,7 +415,7 @@ Public Class DutyRoster
             End Select
             dtDutyAssign.DefaultView.RowFilter = Nothing
             Lev = ""
-            If Date.DaysInMonth(Year(MonthStart), Month(MonthStart)) = MonthStart.Day Then
+            If Date.DaysInMonth(Year(MonthStart), Month(MonthStart)) = MonthStart.Day AndAlso Microsoft.VisualBasic.Weekday(MonthStart) <> 1 Then
                 If Not drnew Is Nothing Then
                     dtReport.Rows.Add(drnew)
                     drnew = dtReport.NewRow()
@@ -641,7 +641,7 @@ Public Class DutyRoster
                     spinTime = 0
 
                     ' The last day of the range closes the open week even when it is not a Sunday.
-                    If Mstart = Mend Then
+                    If Mstart = Mend AndAlso Microsoft.VisualBasic.Weekday(Mstart) <> 1 Then
                         If Not drnew Is Nothing Then
                             drnew.Item("EndDate") = drnew("WeekDate") & " - " & Format(Mstart, dateformat)
                             drnew.Item("WorkingHours") = sumWorking
@@ -760,7 +760,7 @@ Public Class DutyRoster
 
                     ' Besides Sunday, a row also closes at each month end, so WorkingHours never
                     ' spans two months.
-                    If Date.DaysInMonth(Year(MonthStart), Month(MonthStart)) = MonthStart.Day OrElse MonthStart = EnDate Then
+                    If (Date.DaysInMonth(Year(MonthStart), Month(MonthStart)) = MonthStart.Day OrElse MonthStart = EnDate) AndAlso Microsoft.VisualBasic.Weekday(MonthStart) <> 1 Then
                         If Not drnew Is Nothing Then
                             drnew.Item("WorkingHours") = sumWorking
                             sumWorking = 0
