@@ -11,7 +11,7 @@ Namespace EmployeePolicy
         End Sub
 
         ''' <summary>
-        ''' Returns the holiday dates for the year. When IsNone is set, extra rows are appended
+        ''' Returns the holiday dates for the year. When IsNone or IsAll is set, extra rows are appended
         ''' after the data rows, so the first column must take a number and the second a text
         ''' caption.
         ''' </summary>
@@ -28,7 +28,7 @@ Namespace EmployeePolicy
                 dt.Rows.Add(dr)
             End If
 
-            If IsNone Then
+            If IsAll Then
                 dr = dt.NewRow
                 dr(0) = 0
                 dr(1) = "All"
