@@ -79,7 +79,7 @@ Namespace Leave
                 dt.Rows.Add(dr)
             End If
 
-            If IsNone Then
+            If IsAll Then
                 dr = dt.NewRow
                 dr(0) = LInfo.ID
                 dr(1) = 0
