@@ -233,7 +233,7 @@ Public Class DeviceSetupDAL
             'Create the Select statement.
 
             dbCmd = DB.GetSqlStringCommand(" SELECT EmployeeID FROM tb_GE_Employee WHERE EnrollNumber = @EnrollNumber")
-            DB.AddInParameter(dbCmd, "@EnrollNumber", DbType.Int32, EnrollNumber)
+            DB.AddInParameter(dbCmd, "@EnrollNumber", DbType.Int64, EnrollNumber)
 
             'Execute the query.
             Reg = DB.ExecuteScalar(dbCmd)
@@ -246,7 +246,7 @@ Public Class DeviceSetupDAL
     ''' Returns 0 when no employee matches or the query fails.
     ''' </summary>
     Public Function GetEnrollNumber(ByVal EmployeeID As Integer) As Int64
-        Dim Reg As Integer = 0
+        Dim Reg As Int64 = 0
         Dim dbCmd As System.Data.Common.DbCommand
         Try
             'Create the Select statement.
