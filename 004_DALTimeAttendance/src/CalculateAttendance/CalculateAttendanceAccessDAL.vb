@@ -42,6 +42,7 @@ Namespace CalculateAttendance
 
             Catch ex As Exception
                 objEventLog.AddLog(EnumClass.EventState.Error, Now, "Calculate Attendance", "Deleting attendance daily fail.", ex.Message)
+                Throw
             End Try
         End Sub
 
@@ -77,7 +78,8 @@ Namespace CalculateAttendance
 
                 Return dtResult
             Catch ex As Exception
-                Return New DataTable
+                objEventLog.AddLog(EnumClass.EventState.Error, Now, "Calculate Attendance", "Reading duty roster fail.", ex.Message)
+                Throw
             End Try
         End Function
 
@@ -100,6 +102,9 @@ Namespace CalculateAttendance
                 Dim DBCmd As DbCommand = DB.GetSqlStringCommand(SQL)
                 DB.AddInParameter(DBCmd, "@FromDate", DbType.Date, FromDate)
                 DB.AddInParameter(DBCmd, "@ToDate", DbType.Date, ToDate)
+                If FormulaType <> -1 Then
+                    DB.AddInParameter(DBCmd, "@Category", DbType.String, category)
+                End If
                 Dim DT As DataTable = DB.ExecuteDataSet(DBCmd).Tables(0)
                 Return DT
             Catch ex As Exception
@@ -160,7 +165,7 @@ Namespace CalculateAttendance
                 DB.AddInParameter(DBCmd, "@ToDate", DbType.Date, ToDate.Date)
                 DT = DB.ExecuteDataSet(DBCmd).Tables(0)
             Catch ex As Exception
-
+                objEventLog.AddLog(EnumClass.EventState.Error, Now, "Calculate Attendance", "Reading attendance formula columns fail.", ex.Message)
             End Try
 
             Pivot_Formula = ""
@@ -247,14 +252,13 @@ Namespace CalculateAttendance
 
             Pivot_Formula = " SELECT ', SUM(IIF(FormulaName = ''' + Cstr(FormulaName) + ''', CalculatedValue, 0)) As [' + Cstr(FormulaName) + ']' AS COL"
             Pivot_Formula &= " From tb_TA_AttendanceDailyFormula "
-            Pivot_Formula &= " WHERE  CalculatedDate between @FromDate AND @ToDate AND EmployeeID IN (@EmployeeID)"
+            Pivot_Formula &= " WHERE  CalculatedDate between @FromDate AND @ToDate AND EmployeeID IN (" & strEmployeecri & ")"
             Pivot_Formula &= " Group By  FormulaName"
 
             Try
                 DBCmd = DB.GetSqlStringCommand(Pivot_Formula)
                 DB.AddInParameter(DBCmd, "@FromDate", DbType.Date, FromDate.Date)
                 DB.AddInParameter(DBCmd, "@ToDate", DbType.Date, ToDate.Date)
-                DB.AddInParameter(DBCmd, "@EmployeeID", DbType.String, strEmployeecri)
                 DT = DB.ExecuteDataSet(DBCmd).Tables(0)
             Catch ex As Exception
 
@@ -269,7 +273,7 @@ Namespace CalculateAttendance
 
             sSql &= Pivot_Formula
             sSql &= " FROM tb_TA_AttendanceDailyFormula "
-            sSql &= " WHERE CalculatedDate between  @FromDate AND  @ToDate  AND EmployeeID IN (@EmployeeID) "
+            sSql &= " WHERE CalculatedDate between  @FromDate AND  @ToDate  AND EmployeeID IN (" & strEmployeecri & ") "
             sSql &= " Group BY EmployeeID,CalculatedDate"
             sSql &= " ) AS TD RIGHT JOIN ( "
 
@@ -281,7 +285,7 @@ Namespace CalculateAttendance
             sSql &= " IIF(AD.AttendanceDay=0, NULL, AD.AttendanceDay) As AttendanceDay "
 
             sSql &= " FROM tb_TA_AttendanceDaily AD INNER JOIN tb_GE_Employee E ON AD.EmployeeID = E.EmployeeID WHERE AD.CalculatedDate BETWEEN @FromDate  AND  @ToDate "
-            sSql &= " AND E.EmployeeID IN (@EmployeeID)) TDB"
+            sSql &= " AND E.EmployeeID IN (" & strEmployeecri & ")) TDB"
 
             sSql &= " ON TD.EmployeeID1 = TDB.EmployeeID AND TD.CalculatedDate1 = TDB.CalculatedDate) "
             sSql &= " LEFT JOIN tb_GE_Employee E ON TDB.EmployeeID=E.EmployeeID) LEFT JOIN  tb_GE_Location L ON E.LocationID = L.LocationID ) "
@@ -291,7 +295,6 @@ Namespace CalculateAttendance
                 DBCmd = DB.GetSqlStringCommand(sSql)
                 DB.AddInParameter(DBCmd, "@FromDate", DbType.Date, FromDate.Date)
                 DB.AddInParameter(DBCmd, "@ToDate", DbType.Date, ToDate.Date)
-                DB.AddInParameter(DBCmd, "@EmployeeID", DbType.String, strEmployeecri)
                 dt1 = DB.ExecuteDataSet(DBCmd).Tables(0)
             Catch ex As Exception
                 dt1 = New DataTable
@@ -468,7 +471,7 @@ Namespace CalculateAttendance
                     strresult &= " SELECT E.EmployeeID As ID, E.EmployeeName As ReviewBy,SUM( IIF(ISNULL( CalculatedValue),0,CalculatedValue)) As Category FROM "
                     strresult &= " tb_GE_Employee E LEFT JOIN (SELECT * FROM tb_TA_AttendanceDailyFormula Att "
                     strresult &= " WHERE Att.CalculatedDate BETWEEN @FromDate AND @ToDate "
-                    strresult &= " AND FormulaName='" & Category & "'AND EmployeeID IN( " & EmpCri & "))Att"
+                    strresult &= " AND FormulaName=@Category AND EmployeeID IN( " & EmpCri & "))Att"
                     strresult &= " ON Att.EmployeeID=E.EmployeeID WHERE E.EmployeeID IN( " & EmpCri & ")"
                     strresult &= " GROUP BY E.EmployeeID,E.EmployeeName ORDER BY E.EmployeeID"
                 ElseIf reviewby = "Department" Then
@@ -477,30 +480,30 @@ Namespace CalculateAttendance
                     strresult &= " INNER JOIN tb_GE_Location L ON E.LocationID = L.LocationID)"
                     strresult &= " INNER JOIN tb_GE_Companyprofile C ON L.CompanyID= C.CompanyID)"
                     strresult &= " WHERE CalculatedDate BETWEEN @FromDate AND @ToDate"
-                    strresult &= " AND FormulaName='" & Category & "' AND  Att.EmployeeID IN ( " & EmpCri & ") GROUP BY L.LocationID,L.Description,C.CompanyID,C.Name"
+                    strresult &= " AND FormulaName=@Category AND  Att.EmployeeID IN ( " & EmpCri & ") GROUP BY L.LocationID,L.Description,C.CompanyID,C.Name"
                 ElseIf reviewby = "Company" Then
                     strresult &= " SELECT  C.CompanyID As ID, C.Name As ReviewBy, SUM(CalculatedValue ) As Category  FROM (((tb_TA_AttendanceDailyFormula Att"
                     strresult &= " INNER JOIN tb_GE_Employee E ON Att.EmployeeID = E.EmployeeID)"
                     strresult &= " INNER JOIN tb_GE_Location L ON E.LocationID = L.LocationID)"
                     strresult &= " INNER JOIN tb_GE_CompanyProfile C ON L.companyID = C.CompanyID)"
                     strresult &= " WHERE CalculatedDate BETWEEN @FromDate AND @ToDate"
-                    strresult &= " AND FormulaName='" & Category & "' AND Att.EmployeeID IN( " & EmpCri & ")GROUP BY C.CompanyID, C.Name"
+                    strresult &= " AND FormulaName=@Category AND Att.EmployeeID IN( " & EmpCri & ")GROUP BY C.CompanyID, C.Name"
                 ElseIf reviewby = "Designation" Then
                     strresult &= " SELECT  C.ComboID as ID, C.ComboValue As ReviewBy, SUM(CalculatedValue) As Category FROM ((tb_TA_AttendanceDailyFormula Att"
                     strresult &= " INNER JOIN tb_GE_Employee E ON Att.EmployeeID = E.EmployeeID)"
                     strresult &= " INNER JOIN tb_GE_Combo C ON E.DesignationID = C.ComboID)"
                     strresult &= " WHERE CalculatedDate BETWEEN @FromDate AND @ToDate"
-                    strresult &= " AND Att.FormulaName='" & Category & "' AND Att.EmployeeID IN( " & EmpCri & ") GROUP BY C.ComboID, C.ComboValue"
+                    strresult &= " AND Att.FormulaName=@Category AND Att.EmployeeID IN( " & EmpCri & ") GROUP BY C.ComboID, C.ComboValue"
                 ElseIf reviewby = "Shift" Then
                     strresult &= " SELECT ShiftCode as ReviewBy,Sum(CalculatedValue) As Category FROM tb_TA_AttendanceDailyFormula AttF"
                     strresult &= " LEFT JOIN tb_TA_AttendanceDaily Att ON AttF.EmployeeID = Att.EmployeeID AND AttF.CalculatedDate = Att.CalculatedDate"
                     strresult &= " WHERE AttF.CalculatedDate BETWEEN @FromDate AND @ToDate"
-                    strresult &= " AND AttF.EmployeeID IN (" & EmpCri & ") AND FormulaName= '" & Category & "' GROUP BY shiftcode,ShiftName"
+                    strresult &= " AND AttF.EmployeeID IN (" & EmpCri & ") AND FormulaName= @Category GROUP BY shiftcode,ShiftName"
                 ElseIf reviewby = "Daily" Then
                     strresult &= " SELECT DISTINCT Att.CalculatedDate As ReviewBy,IIF(ISNULL(AttF.Category),0,AttF.Category) As Category FROM tb_TA_AttendanceDaily Att LEFT JOIN ("
                     strresult &= " SELECT CalculatedDate As ReviewBy, SUM( CalculatedValue ) as Category FROM tb_TA_AttendanceDailyFormula Att"
                     strresult &= " WHERE CalculatedDate BETWEEN @FromDate AND @ToDate"
-                    strresult &= " AND Att.FormulaName='" & Category & "' AND Att.EmployeeID IN( " & EmpCri & ") GROUP BY Calculateddate  "
+                    strresult &= " AND Att.FormulaName=@Category AND Att.EmployeeID IN( " & EmpCri & ") GROUP BY Calculateddate  "
                     strresult &= " ) AttF ON Att.CalculatedDate=AttF.ReviewBy  WHERE CalculatedDate BETWEEN #" & Format(FromDate, "yyyy/MM/dd") & "# AND #" & Format(ToDate, "yyyy/MM/dd") & "#"
                     strresult &= " AND Att.EmployeeID IN(" & EmpCri & ") ORDER BY CalculatedDate"
                 ElseIf reviewby = "Weekly" Then
@@ -509,7 +512,7 @@ Namespace CalculateAttendance
                     strresult &= " SELECT DATEADD('d', -1 * (DATEPART('w', CalculatedDate) - 1), CalculatedDate) AS StartDate, DATEADD('d', 7 - (DATEPART('w', CalculatedDate)), CalculatedDate) AS EndDate,"
                     strresult &= " SUM( CalculatedValue) As Category FROM tb_TA_AttendanceDailyFormula Att "
                     strresult &= " WHERE CalculatedDate BETWEEN @FromDate AND @ToDate"
-                    strresult &= " AND Att.EmployeeID IN (" & EmpCri & ") AND FormulaType='" & Category & "'"
+                    strresult &= " AND Att.EmployeeID IN (" & EmpCri & ") AND FormulaName=@Category"
                     strresult &= " GROUP BY DATEADD('d', -1 * (DATEPART('w', CalculatedDate) - 1), CalculatedDate), DATEADD('d', 7 - (DATEPART('w', CalculatedDate)), CalculatedDate)"
                     strresult &= " )AttF ON AttF.StartDate = DATEADD('d', -1 * (DATEPART('w', Att.CalculatedDate) - 1), Att.CalculatedDate) AND AttF.EndDate = DATEADD('d', 7 - (DATEPART('w', Att.CalculatedDate)), Att.CalculatedDate)"
                     strresult &= " WHERE Att.CalculatedDate BETWEEN @FromDate AND @ToDate  AND Att.EmployeeID IN (" & EmpCri & ")"
@@ -521,7 +524,7 @@ Namespace CalculateAttendance
                     strresult &= " SUM (CalculatedValue) As Category "
                     strresult &= " FROM tb_TA_AttendanceDailyFormula Att "
                     strresult &= " WHERE CalculatedDate BETWEEN @FromDate AND @ToDate "
-                    strresult &= " AND Att.EmployeeID IN ( " & EmpCri & ") AND FormulaType='" & Category & "'"
+                    strresult &= " AND Att.EmployeeID IN ( " & EmpCri & ") AND FormulaName=@Category"
                     strresult &= " GROUP BY Cstr(Year(CalculatedDate)) + '-' + Cstr(Month(CalculatedDate)) + '-01'"
                     strresult &= " ) AttF ON AttF.ReviewBy= Cstr(Year(Att.CalculatedDate)) + '-' + Cstr(Month(Att.CalculatedDate)) + '-01'"
                     strresult &= " WHERE CalculatedDate BETWEEN #" & Format(FromDate, "yyyy/MM/dd") & "# AND #" & Format(ToDate, "yyyy/MM/dd") & "# AND Att.EmployeeID IN (" & EmpCri & ")"
