@@ -162,7 +162,7 @@ Namespace DutyRoster
                     ds.AcceptChanges()
 
                     ' CInt throws on a blank or non-numeric part, such as from a trailing comma.
-                    ' The empty Catch then skips every insert, and the later updates find no rows.
+                    ' The Catch then shows the message and returns False before the later updates.
                     For Each EmpID In EmpCri.Split(",")
                         CurrentDate = FromDate
                         ' ToDate is inclusive, so the 1st to the 3rd gives 3 rows per employee.
@@ -180,7 +180,8 @@ Namespace DutyRoster
                     ' Transactional: the inserts all commit or all roll back.
                     DB.UpdateDataSet(ds, "tmpDutyRoster", da.InsertCommand, da.UpdateCommand, da.DeleteCommand, Microsoft.Practices.EnterpriseLibrary.Data.UpdateBehavior.Transactional)
                 Catch ex As Exception
-
+                    MsgBox(ex.Message.ToString)
+                    Return False
                 End Try
 
                 ' The LEFT JOIN leaves Null in rows with no saved entry, and the later steps fill
@@ -439,7 +440,7 @@ Namespace DutyRoster
                 Dim DBCmd As DbCommand = DB.GetSqlStringCommand(strSQL)
                 DB.AddInParameter(DBCmd, "@FromDate", DbType.Date, FromDate)
                 DB.AddInParameter(DBCmd, "@ToDate", DbType.Date, ToDate)
-                DB.ExecuteReader(DBCmd)
+                DB.ExecuteNonQuery(DBCmd)
                 Return True
             Catch ex As Exception
                 Return False
