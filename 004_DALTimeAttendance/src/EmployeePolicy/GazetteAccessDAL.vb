@@ -116,15 +116,14 @@ Namespace EmployeePolicy
             Try
                 Dim sqlGazetteList As DbCommand
 
-                ' Both bounds are inclusive. Any exception is swallowed and an empty table is
-                ' returned.
+                ' Both bounds are inclusive. Any exception is passed on to the caller.
                 sqlGazetteList = DB.GetSqlStringCommand("select * from tb_TA_Gazette where GDate  Between @FromDate AND @ToDate ")
                 DB.AddInParameter(sqlGazetteList, "@FromDate", DbType.Date, FromDate)
                 DB.AddInParameter(sqlGazetteList, "@ToDate", DbType.Date, ToDate)
                 Return DB.ExecuteDataSet(sqlGazetteList).Tables(0)
 
             Catch ex As Exception
-                Return New DataTable
+                Throw
             End Try
         End Function
 
