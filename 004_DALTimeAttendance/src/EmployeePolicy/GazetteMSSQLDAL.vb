@@ -110,7 +110,7 @@ Namespace EmployeePolicy
                 Return DB.ExecuteDataSet(sqlGazetteList).Tables(0)
 
             Catch ex As Exception
-                Return New DataTable
+                Throw
 
             End Try
         End Function
