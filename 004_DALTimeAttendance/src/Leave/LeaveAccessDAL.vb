@@ -32,7 +32,7 @@ Namespace Leave
             str = "    DELETE FROM tb_TA_LeaveItem WHERE LeaveID = @LeaveID   "
             sqlStatement = DB.GetSqlStringCommand(str)
             DB.AddInParameter(sqlStatement, "@LeaveID", DbType.Int32, LeaveID)
-            Return DB.ExecuteScalar(sqlStatement)
+            Return DB.ExecuteNonQuery(sqlStatement) > 0
         End Function
 
         Public Function GetLeave(ByVal LInfo As LeaveInfo) As DataTable Implements ILeaveDAL.GetLeave
