@@ -56,8 +56,7 @@ Public Class LeaveBalanceAccessDAL
 
 
         Dim objValue As Object = Nothing
-        sSQL = "Select ', Sum(IIF(TMP.LeaveID = ' + Cstr(TMP.LeaveID)+', mCount, 0)) As [' + Cstr(LeaveName) + ']' +"
-        sSQL &= " ', Sum(IIF(LeaveID =' + Cstr(TMP.LeaveID)+' ,mCount,0)) As [' + Cstr(TMP.LeaveID) + ']' "
+        sSQL = "Select TMP.LeaveID, LeaveName "
         sSQL &= " From tb_TA_LeaveItem TMP INNER JOIN tb_TA_LeavePolicy  "
         sSQL &= " ON TMP.LeaveID = tb_TA_LeavePolicy.LeaveID "
         sSQL &= " WHERE LeavePolicyGroupID = @GroupID "
@@ -70,7 +69,10 @@ Public Class LeaveBalanceAccessDAL
         DT.Load(DB.ExecuteReader(ObjCmd))
         sSQL = "SELECT EmployeeID, EmployeeCode, EmployeeName "
         For i As Integer = 0 To DT.Rows.Count - 1
-            sSQL += DT.Rows(i)(0)
+            Dim LeaveIDText As String = Convert.ToInt32(DT.Rows(i)("LeaveID")).ToString(Globalization.CultureInfo.InvariantCulture)
+            Dim LeaveNameText As String = Convert.ToString(DT.Rows(i)("LeaveName")).Replace("[", "").Replace("]", "")
+            sSQL &= ", Sum(IIF(TMP.LeaveID = " & LeaveIDText & ", mCount, 0)) As [" & LeaveNameText & "]"
+            sSQL &= ", Sum(IIF(LeaveID =" & LeaveIDText & " ,mCount,0)) As [" & LeaveIDText & "]"
         Next
 
         sSQL &= "  FROM "
