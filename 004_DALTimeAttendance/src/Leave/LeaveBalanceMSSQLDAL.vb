@@ -59,7 +59,7 @@ Public Class LeaveBalanceMSSQLDAL
         sMainSQL &= "  SELECT EmployeeID,EmployeeCode,EmployeeName"
         sSQL = "   Declare @sql VarChar(4000) "
         sSQL &= "  Set @sql =''"
-        sSQL &= "  SELECT @sql = @sql + ', SUM(Case TMP.LeaveID When ' + Cast(TMP.LeaveID As VarChar(5)) + ' Then mCount End) As ''' + Cast(LeaveName As VarChar(50)) + ''''  "
+        sSQL &= "  SELECT @sql = @sql + ', SUM(Case TMP.LeaveID When ' + Cast(TMP.LeaveID As VarChar(5)) + ' Then mCount End) As ''' + Replace(Cast(LeaveName As VarChar(50)), '''', '''''') + ''''  "
         sSQL &= "  + ', sum(CASE LeaveID When ' + Cast(TMP.LeaveID As VarChar(5)) + ' Then mCount Else 0 End) As ''' + Cast(TMP.LeaveID As VarChar(5)) + ''''      "
         sSQL &= "  FROM tb_TA_LeaveItem TMP  INNER JOIN tb_TA_LeavePolicy  "
         sSQL &= "  ON TMP.LeaveID=tb_TA_LeavePolicy.LeaveID     "
@@ -71,7 +71,7 @@ Public Class LeaveBalanceMSSQLDAL
             DB.AddInParameter(ObjCmd, "@GroupID", DbType.Int32, GroupID)
             objValue = DB.ExecuteScalar(ObjCmd)
         Catch ex As Exception
-
+            Throw
         End Try
 
         If objValue IsNot Nothing Then sSQL = objValue Else sSQL = ""
@@ -102,7 +102,7 @@ Public Class LeaveBalanceMSSQLDAL
             DT.Load(DB.ExecuteReader(ObjCmd))
             Return DT
         Catch ex As Exception
-            Return New DataTable
+            Throw
         End Try
     End Function
     Public Function GetOpeningLeaveBalance(ByVal EmployeeID As Integer, ByVal LeaveID As Integer, ByVal SeekDate As Date, ByRef EntryDate As Date, ByRef OpeningBal As Double) As Boolean Implements ILeaveBalanceDAL.GetOpeningLeaveBalance
@@ -119,7 +119,7 @@ Public Class LeaveBalanceMSSQLDAL
         DB.AddInParameter(ObjCmd, "@LeaveID", DbType.Int32, LeaveID)
         DB.AddInParameter(ObjCmd, "@SeekDate", DbType.DateTime, SeekDate)
         DB.AddOutParameter(ObjCmd, "@EntryDate", DbType.DateTime, 8)
-        DB.AddOutParameter(ObjCmd, "@OpeningBal", DbType.Single, 8)
+        DB.AddOutParameter(ObjCmd, "@OpeningBal", DbType.Double, 8)
         DB.ExecuteNonQuery(ObjCmd)
 
         If IsDBNull(ObjCmd.Parameters("@EntryDate").Value) Or IsDBNull(ObjCmd.Parameters("@OpeningBal").Value) Then
