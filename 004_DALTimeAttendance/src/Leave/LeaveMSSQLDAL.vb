@@ -32,6 +32,7 @@ Public Class LeaveMSSQLDAL
         sSQL &= "   BEGIN    SET @Error=@@Error     END   "
         sSQL &= "   IF @Error=0 BEGIN    COMMIT TRANSACTION END     "
         sSQL &= "  ELSE   BEGIN   ROLLBACK TRANSACTION   END   "
+        sSQL &= " SELECT CASE WHEN @Error=0 THEN 1 ELSE 0 END "
 
         ObjCmd = DB.GetSqlStringCommand(sSQL)
         DB.AddInParameter(ObjCmd, "@LeaveID", DbType.Int32, LeaveID)
