@@ -34,9 +34,8 @@ Namespace Leave
             Cmd = DB.GetSqlStringCommand(SQL)
 
             DB.AddInParameter(Cmd, "@LeavePolicyGroupID", DbType.Int32, LeavePolicyGroupID)
-            ' A DELETE returns no row, so ExecuteScalar yields Nothing and the result converts to
-            ' False whether or not rows were removed.
-            Return DB.ExecuteScalar(Cmd)
+            ' The result is True when at least one policy row was removed.
+            Return (DB.ExecuteNonQuery(Cmd) > 0)
         End Function
 
         Public Function DeleteLeavePolicyGroup(ByVal LeavePolicyGroupID As Integer) As Boolean Implements ILeavePolicyGroupDAL.DeleteLeavePolicyGroup
@@ -48,8 +47,8 @@ Namespace Leave
             Cmd = DB.GetSqlStringCommand(SQL)
 
             DB.AddInParameter(Cmd, "@LeavePolicyGroupID", DbType.Int32, LeavePolicyGroupID)
-            ' A DELETE returns no row, so the result converts to False in every case.
-            Return DB.ExecuteScalar(Cmd)
+            ' The result is True when the group row was removed.
+            Return (DB.ExecuteNonQuery(Cmd) > 0)
         End Function
 
         Public Function GetLeavePolicy(ByVal LeavePolicyGroupID As Integer) As DataTable Implements ILeavePolicyGroupDAL.GetLeavePolicy
@@ -72,10 +71,11 @@ Namespace Leave
 
             DB.AddInParameter(Cmd, "@LeavePolicyGroupID", DbType.Int32, LeavePolicyGroupID)
             Try
-                ' On error a message box is shown and the empty table is returned.
+                ' On error the failure is logged and the exception is passed to the caller.
                 Dt.Load(DB.ExecuteReader(Cmd))
             Catch ex As Exception
-                MsgBox(ex.Message.ToString)
+                objEvent.AddLog(EnumClass.EventState.Unsuccessful, Now, "frm_TA_LeavePolicyGroup", "GetLeavePolicy : " & LeavePolicyGroupID, ex.Message.ToString)
+                Throw
             End Try
 
             Return Dt
@@ -196,16 +196,19 @@ Namespace Leave
             DB.AddInParameter(Cmd, "@Description", DbType.String, LInfo.Description)
             DB.AddInParameter(Cmd, "@LeavePolicyGroupID", DbType.Int32, LInfo.LeavePolicyGroupID)
             ' No row updated means a new group or an unknown ID. The code then inserts and returns
-            ' the highest ID as the new group's ID. That holds only while no other group is
-            ' inserted between the two commands.
+            ' the identity that insert created, read on the same connection.
             If DB.ExecuteNonQuery(Cmd) <= 0 Then
                 SQL = " INSERT INTO tb_TA_LeavePolicyGroup ([Description]) VALUES ( @Description)"
                 Cmd = DB.GetSqlStringCommand(SQL)
                 DB.AddInParameter(Cmd, "@Description", DbType.String, LInfo.Description)
-                DB.ExecuteScalar(Cmd)
-                Cmd = DB.GetSqlStringCommand("  SELECT Top 1 Max(LeavePolicyGroupID) as LeaveID From tb_TA_LeavePolicyGroup ")
-
-                Return DB.ExecuteScalar(Cmd)
+                Using Conn As System.Data.Common.DbConnection = DB.CreateConnection()
+                    Conn.Open()
+                    Cmd.Connection = Conn
+                    Cmd.ExecuteNonQuery()
+                    Cmd = DB.GetSqlStringCommand(" SELECT @@IDENTITY ")
+                    Cmd.Connection = Conn
+                    Return Cmd.ExecuteScalar()
+                End Using
             Else
                 Return LInfo.LeavePolicyGroupID
 
@@ -282,9 +285,8 @@ Namespace Leave
 
             Cmd = DB.GetSqlStringCommand(SQL)
             DB.AddInParameter(Cmd, "@LeavePolicyGroupID", DbType.Int32, LeavePolicyGroupID)
-            ' The script selects nothing, so ExecuteScalar yields Nothing, which converts to False
-            ' even after a successful delete.
-            DeleteLeavePolicy = DB.ExecuteScalar(Cmd)
+            ' The result is True when at least one policy row was deleted.
+            DeleteLeavePolicy = (DB.ExecuteNonQuery(Cmd) > 0)
         End Function
 
         Public Function DeleteLeavePolicyGroup(ByVal LeavePolicyGroupID As Integer) As Boolean Implements ILeavePolicyGroupDAL.DeleteLeavePolicyGroup
@@ -312,9 +314,8 @@ Namespace Leave
 
             Cmd = DB.GetSqlStringCommand(SQL)
             DB.AddInParameter(Cmd, "@LeavePolicyGroupID", DbType.Int32, LeavePolicyGroupID)
-            ' The script selects nothing, so the result converts to False whether or not a row was
-            ' deleted.
-            DeleteLeavePolicyGroup = DB.ExecuteScalar(Cmd)
+            ' The result is True when the group row was deleted.
+            DeleteLeavePolicyGroup = (DB.ExecuteNonQuery(Cmd) > 0)
         End Function
 
         Public Function GetLeavePolicy(ByVal LeavePolicyGroupID As Integer) As DataTable Implements ILeavePolicyGroupDAL.GetLeavePolicy
@@ -357,7 +358,7 @@ Namespace Leave
             SQL += "  Set @sql = 'select LeavePolicyGroupID As ''@LeavePolicyGroupID'', Description'    "
             ' Cast to VarChar(50) keeps at most 50 characters of '$' plus the name, so a name over
             ' 49 characters is cut in the column title.
-            SQL += "  Select @sql = @sql + ', sum(CASE LeaveID When ' + Cast(LeaveID As VarChar(5)) + ' Then mCount Else 0 End) As ''' + Cast('$'+LeaveName As VarChar(50)) + ''''   "
+            SQL += "  Select @sql = @sql + ', sum(CASE LeaveID When ' + Cast(LeaveID As VarChar(5)) + ' Then mCount Else 0 End) As ''' + Replace(Cast('$'+LeaveName As VarChar(50)), '''', '''''') + ''''   "
             SQL += "  From tb_TA_LeaveItem    "
             SQL += "   Order By LeaveID    "
             SQL += "  Set @sql = @sql +   "
@@ -465,17 +466,16 @@ Namespace Leave
             SQL += "  IF EXISTS (SELECT * FROM tb_TA_LeavePolicyGroup WHERE LeavePolicyGroupID=@LeavePolicyGroupID)    "
             SQL += "  BEGIN      "
             SQL += "  UPDATE tb_TA_LeavePolicyGroup SET [Description]=@Description  WHERE LeavePolicyGroupID=@LeavePolicyGroupID    "
+            SQL += "  SET @Error=@@Error "
             SQL += "  SELECT @LeavePolicyGroupID      "
             SQL += "  END  "
             SQL += "  ELSE       "
             SQL += "  BEGIN      "
             SQL += "  INSERT INTO tb_TA_LeavePolicyGroup  (        [Description]  )    VALUES    (    @Description  )     "
+            SQL += "  SET @Error=@@Error "
             SQL += "  SELECT @@IDENTITY   "
             SQL += "  END  "
 
-            SQL += "  BEGIN    "
-            SQL += "  SET @Error=@@Error "
-            SQL += "  END "
             SQL += "  IF @Error=0    "
             SQL += "  BEGIN    "
             SQL += "  COMMIT TRANSACTION  "
