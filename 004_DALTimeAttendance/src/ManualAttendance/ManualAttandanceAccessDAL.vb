@@ -33,10 +33,10 @@ Namespace ManualAttendance
                 DB.ExecuteNonQuery(cmd)
 
                 If Not ColCaption = "" Then
-                    strDeleteSQL = "DELETE FROM tb_GE_ColumnCaption WHERE ColumnIndex = @ColIndex AND ColCaption = @ColCaption"
-                    cmd = DB.GetSqlStringCommand(strDeleteSQL)
+                    cmd = DB.GetSqlStringCommand("INSERT INTO tb_GE_ColumnCaption (ColumnIndex, ColCaption, GridID) VALUES (@ColIndex, @ColCaption, @GridID)")
                     DB.AddInParameter(cmd, "@ColIndex", DbType.Int32, ColIndex)
                     DB.AddInParameter(cmd, "@ColCaption", DbType.String, ColCaption)
+                    DB.AddInParameter(cmd, "@GridID", DbType.Int32, GridID)
                     DB.ExecuteNonQuery(cmd)
                 End If
 
@@ -135,7 +135,7 @@ Namespace ManualAttendance
             Dim strSQL As String = ""
 
             Try
-                If Not PressTime.ToString = "01/01/0001 12:00:00 AM" Then
+                If Not PressTime = DateTime.MinValue Then
                     If Status = 0 Then ' Active
                         strSQL &= " UPDATE tb_IOTA_EmployeeLog Set Inactive = 0 Where EmployeeID = @EmployeeID AND Press_Time = @PressTime AND Is_In = @Is_In "
                     ElseIf Status = 1 Then ' Inactive
@@ -168,7 +168,7 @@ Namespace ManualAttendance
                 DB.AddInParameter(cmd, "@AttDate", DbType.DateTime, AttDate)
                 DB.ExecuteScalar(cmd)
 
-                If Not Comment.Trim = "" Then
+                If Not (Comment Is Nothing OrElse Comment.Trim = "") Then
                     strSQL = " INSERT INTO tb_IOTA_AttendanceComment ([EmployeeID], [AttDate],  [Comment]) VALUES (@EmployeeID, @AttDate, @Comment) "
                     cmd = DB.GetSqlStringCommand(strSQL)
                     DB.AddInParameter(cmd, "@EmployeeID", DbType.Int32, EmployeeID)
