@@ -49,7 +49,7 @@ Namespace ManualAttendance
             Dim strSQL As String = ""
 
             strSQL = " DELETE FROM tb_IOTA_AttendanceComment WHERE EmployeeID = @EmployeeID AND AttDate = @AttDate "
-            If Not Comment.Trim = "" Then
+            If Comment IsNot Nothing AndAlso Not Comment.Trim = "" Then
                 strSQL &= " INSERT INTO tb_IOTA_AttendanceComment ([EmployeeID], [AttDate],  [Comment]) VALUES (@EmployeeID, @AttDate, @Comment) "
             End If
 
@@ -209,7 +209,7 @@ Namespace ManualAttendance
             Dim strSQL As String = ""
             Dim strWhere As String = ""
             Try
-                If Not PressTime.ToString = "01/01/0001 12:00:00 AM" Then
+                If Not PressTime = DateTime.MinValue Then
                     If isInOut Then
                         strWhere = " Where EmployeeID = @EmployeeID AND Press_Time = @PressTime AND Is_In = @Is_In "
                     Else
