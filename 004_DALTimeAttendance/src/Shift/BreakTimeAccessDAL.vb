@@ -109,7 +109,7 @@ Public Class BreakTimeAccessDAL
             DB.AddInParameter(cmd, "@Alert", DbType.Boolean, objInfo.Alert)
             DB.AddInParameter(cmd, "@IncludeInWorkingHour", DbType.Boolean, objInfo.IncludeInWorkingHour)
             DB.AddInParameter(cmd, "@ShiftID", DbType.Int32, objInfo.ShiftID)
-            rtv = CInt(DB.ExecuteScalar(cmd))
+            rtv = DB.ExecuteNonQuery(cmd)
         End If
 
         Return rtv
