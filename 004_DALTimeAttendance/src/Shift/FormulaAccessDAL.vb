@@ -65,7 +65,7 @@ Public Class FormulaAccessDAL
             Dim _data As DataSet = DB.ExecuteDataSet(cmd)
             Return _data.Tables(0)
         Catch ex As Exception
-            Return New DataTable()
+            Throw
         End Try
     End Function
 
