@@ -107,7 +107,7 @@ Public Class FormulaMSSQLDAL
             Return DB.ExecuteDataSet(cmd).Tables(0)
 
         Catch ex As Exception
-
+            objEventLog.AddLog(CommonInfo.EnumClass.EventState.EventError, Now, "Shift Policy", "Shift Policy Formula of shift :" & Shift & " cannot load.", ex.Message)
             Return New DataTable
 
         End Try
