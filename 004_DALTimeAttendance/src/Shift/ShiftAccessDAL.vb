@@ -53,14 +53,14 @@ Public Class ShiftAccessDAL
     Public Function GetReportShiftFormulaByShiftID(ByVal ShiftID As Integer) As System.Data.DataTable Implements IShiftDAL.GetReportShiftFormulaByShiftID
         Dim dt As New DataTable
         Dim sSql As String = "Select  F.Description, "
-        sSql &= " IIF(Formulatype=0, DateAdd('m', -1 * MaxValue, DateAdd('m', Cint(AdjustTo), DutyIn )),"
-        sSql &= " IIF(Formulatype=1, DateAdd('m', Cint(AdjustFrom), DutyIn ),"
-        sSql &= " IIF(Formulatype=2, DateAdd('m', -1 * MaxValue, DateAdd('m', Cint(AdjustTo), DutyOut )),"
-        sSql &= " IIF(Formulatype=3, DateAdd('m', Cint(AdjustFrom), DutyOut ))))) As StartTime, "
-        sSql &= " IIF(Formulatype=0, DateAdd('m',MaxValue,DateAdd('m', -1 * MaxValue, DateAdd('m', Cint(AdjustTo), DutyIn ))),"
-        sSql &= " IIF(Formulatype=1, DateAdd('m',MaxValue, DateAdd('m', Cint(AdjustFrom), DutyIn )),"
-        sSql &= " IIF(Formulatype=2, DateAdd('m', AdjustTo, DutyOut),"
-        sSql &= " IIF(Formulatype=3, DateAdd('m', MaxValue, DateAdd ('m', Cint(AdjustFrom), DutyOut )))))) As EndTime ,"
+        sSql &= " IIF(Formulatype=0, DateAdd('n', -1 * MaxValue, DateAdd('n', Cint(AdjustTo), DutyIn )),"
+        sSql &= " IIF(Formulatype=1, DateAdd('n', Cint(AdjustFrom), DutyIn ),"
+        sSql &= " IIF(Formulatype=2, DateAdd('n', -1 * MaxValue, DateAdd('n', Cint(AdjustTo), DutyOut )),"
+        sSql &= " IIF(Formulatype=3, DateAdd('n', Cint(AdjustFrom), DutyOut ))))) As StartTime, "
+        sSql &= " IIF(Formulatype=0, DateAdd('n',MaxValue,DateAdd('n', -1 * MaxValue, DateAdd('n', Cint(AdjustTo), DutyIn ))),"
+        sSql &= " IIF(Formulatype=1, DateAdd('n',MaxValue, DateAdd('n', Cint(AdjustFrom), DutyIn )),"
+        sSql &= " IIF(Formulatype=2, DateAdd('n', AdjustTo, DutyOut),"
+        sSql &= " IIF(Formulatype=3, DateAdd('n', MaxValue, DateAdd ('n', Cint(AdjustFrom), DutyOut )))))) As EndTime ,"
         ' Unit 2 is labelled "by Day" only when RoundValue is 1. Any other unit value falls back
         ' to "by Count".
         sSql &= " IIF(F.Unit=0, 'by Minute', IIF(F.Unit =1 , 'by Hour',IIF(F.Unit = 2, IIF( RoundValue =1 ,'by Day','by Count'),'by Count'))) As Unit,"
@@ -87,10 +87,9 @@ Public Class ShiftAccessDAL
         Dim dt As New DataTable
         '  Break Time is not included
         sSql &= " Select S.ShiftID, S.Description, ShortCode,"
-        ' DateValue keeps only the date of DutyIn, so AdjustTo is added to the start of that day.
-        sSql &= " EarlyOT,DateAdd( 'm', EOT.AdjustTo, DateValue(DutyIn)) as EarlyOTEnd,"
+        sSql &= " EarlyOT,DateAdd( 'n', EOT.AdjustTo, DutyIn) as EarlyOTEnd,"
         sSql &= " DutyIn,Late,EarlyOut,DutyOut,"
-        sSql &= " OTStart,DateAdd( 'm', Cint(OT.AdjustTo) + Cint( OT.MaxValue), DateValue(DutyOut))"
+        sSql &= " OTStart,DateAdd( 'n', Cint(OT.AdjustFrom) + Cint( OT.MaxValue), DutyOut)"
         sSql &= " As OTEnd"
         sSql &= " from ((tb_TA_ShiftPolicy S LEFT JOIN "
         sSql &= " (Select top 1 * from tb_TA_AttendanceFormulaPolicy"
@@ -98,7 +97,7 @@ Public Class ShiftAccessDAL
         sSql &= " ORDER BY AdjustTo desc)AS EOT ON S.ShiftID=EOT.ShiftID) LEFT JOIN "
         sSql &= " (Select  top 1 * from tb_TA_AttendanceFormulaPolicy"
         sSql &= " WHERE ShiftID = @ShiftID AND FormulaType=3 "
-        sSql &= " ORDER BY AdjustFrom asc) As OT ON EOT.ShiftID=OT.ShiftID)"
+        sSql &= " ORDER BY AdjustFrom asc) As OT ON S.ShiftID=OT.ShiftID)"
         sSql &= " Where S.ShiftID =@ShiftID"
 
         cmd = DB.GetSqlStringCommand(sSql)
@@ -210,10 +209,15 @@ Public Class ShiftAccessDAL
             DB.AddInParameter(cmd, "@EarlyOut", DbType.String, objInfo.EarlyOut)
             DB.AddInParameter(cmd, "@OTStart", DbType.String, objInfo.OTStart)
 
-            DB.ExecuteNonQuery(cmd)
-            ' ------- Get new ShiftID ----------
-            cmd = DB.GetSqlStringCommand("SELECT Top 1 Max(S.ShiftID) AS ShiftID From tb_TA_ShiftPolicy AS S")
-            dt.Load(DB.ExecuteReader(cmd))
+            Using conn As DbConnection = DB.CreateConnection()
+                conn.Open()
+                cmd.Connection = conn
+                cmd.ExecuteNonQuery()
+                ' ------- Get new ShiftID ----------
+                cmd = DB.GetSqlStringCommand("SELECT @@IDENTITY AS ShiftID")
+                cmd.Connection = conn
+                dt.Load(cmd.ExecuteReader())
+            End Using
         End If
 
         Return dt
