@@ -131,10 +131,10 @@ Namespace Shift
             Dim sql As String = ""
             Dim DT = New DataTable
             sql &= " Select S.ShiftID, S.Description, ShortCode,"
-            sql &= " EarlyOT,Convert(varchar(11), DateAdd( minute, EOT.AdjustTo, cast(DutyIn as smallDateTime)),101) as EarlyOTEnd,"
+            sql &= " EarlyOT,Convert(varchar(11), DateAdd( minute, EOT.AdjustTo, cast(DutyIn as smallDateTime)),108) as EarlyOTEnd,"
             sql &= " DutyIn,Late,EarlyOut,DutyOut,"
             'OT min hour day
-            sql &= " OTStart,Convert(varchar(11), DateAdd( minute, cast(OT.AdjustTo as int) + cast( OT.MaxValue as int), Cast(DutyOut as smalldatetime)),101)"
+            sql &= " OTStart,Convert(varchar(11), DateAdd( minute, cast(OT.AdjustFrom as int) + cast( OT.MaxValue as int), Cast(DutyOut as smalldatetime)),108)"
             sql &= " As OTEnd"
             ' The LEFT JOIN keeps the shift row even when it has no such formula; the derived end
             ' columns are then NULL.
@@ -144,7 +144,7 @@ Namespace Shift
             sql &= " ORDER BY AdjustTo desc)AS EOT ON S.ShiftID=EOT.ShiftID LEFT JOIN "
             sql &= " (Select  top 1 * from tb_TA_AttendanceFormulaPolicy"
             sql &= " WHERE ShiftID = @ShiftID AND FormulaType=3 "
-            sql &= " ORDER BY AdjustFrom asc) As OT ON EOT.ShiftID=OT.ShiftID"
+            sql &= " ORDER BY AdjustFrom asc) As OT ON S.ShiftID=OT.ShiftID"
             sql &= " Where S.ShiftID =@ShiftID"
 
             DBCmd = DB.GetSqlStringCommand(sql)
