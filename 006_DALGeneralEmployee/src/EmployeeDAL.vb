@@ -41,6 +41,7 @@ Public Class EmployeeDAL
             DB.ExecuteNonQuery(cmd)
         Catch ex As Exception
             objEvent.AddLog(CommonInfo.EnumClass.EventState.Fail, Now, "frm_GE_ImportEmployee", " Import to Employee from Excel but Error For EmployeeID= " & objEmpInfo.EmployeeID, ex.Message.ToString)
+            Throw
         End Try
     End Sub
 
@@ -69,6 +70,7 @@ Public Class EmployeeDAL
             DB.ExecuteNonQuery(cmd)
         Catch ex As Exception
             objEvent.AddLog(CommonInfo.EnumClass.EventState.Fail, Now, "frm_GE_ImportEmployee", " Update to Employee from Excel but Error For EmployeeID= " & objEmpInfo.EmployeeID, ex.Message.ToString)
+            Throw
         End Try
     End Sub
 

@@ -17,7 +17,7 @@ Namespace Employee
         Private objGeneral As New BLGeneral.General.General
         ''' <summary>
         ''' Returns -1 when the employee is a duplicate, and nothing is written. ID 0 means a new
-        ''' employee. Otherwise the saved EmployeeID is returned.
+        ''' employee. Otherwise the saved EmployeeID is returned, or 0 when the write fails.
         ''' </summary>
         Public Function SaveEmployee(ByVal EmpInfo As CommonInfo.General.EmployeeInfo, ByVal isResign As Boolean) As Integer
             ' The duplicate check runs before a key is issued, so a rejected save uses up no
@@ -29,7 +29,11 @@ Namespace Employee
                 ' The new ID must be set on EmpInfo before AddEmployee, so that the row and the
                 ' menu rights added next share the same key.
                 EmpInfo.EmployeeID = objGeneral.GenerateKey(EnumClass.GenerateKeyType.KeyEmployee)
-                objEmployeeDAL.AddEmployee(EmpInfo)
+                Try
+                    objEmployeeDAL.AddEmployee(EmpInfo)
+                Catch ex As Exception
+                    Return 0
+                End Try
                 ' Runs only for new employees, and only after the employee row exists. Existing
                 ' employees keep their menu rights.
                 AddUserIDLevel(EmpInfo.EmployeeID)
@@ -38,7 +42,11 @@ Namespace Employee
                 Return EmpInfo.EmployeeID
             Else
                 ' isResign only reaches the data layer on update. A new employee ignores it.
-                objEmployeeDAL.UpdateEmployee(EmpInfo, isResign)
+                Try
+                    objEmployeeDAL.UpdateEmployee(EmpInfo, isResign)
+                Catch ex As Exception
+                    Return 0
+                End Try
                 objEventLogDAL.AddLog(EnumClass.EventState.NormalLog, Date.Now, "frm_GE_Employee_Setup", "Updating For Employee , EnrollNumber is " & EmpInfo.EnrollNumber, "Updating SuccessFully")
                 Return EmpInfo.EmployeeID
             End If
