@@ -254,7 +254,7 @@ Namespace Employee
                     Next
                 End If
             Next
-            TV.SelectedNode = TV.Nodes("0")
+            If TV.Nodes.Count > 0 Then TV.SelectedNode = TV.Nodes(0)
             TV.ExpandAll()
         End Sub
         ''' <summary>
