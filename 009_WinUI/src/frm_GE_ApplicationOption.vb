@@ -27,7 +27,7 @@ Public Class frm_GE_ApplicationOption
             Select Case intMSG
                 Case MsgBoxResult.Yes
                     btnSave_Click(btnSave, New System.EventArgs)
-                    e.Cancel = False
+                    e.Cancel = IsSaveConfirm
                 Case MsgBoxResult.No
                     e.Cancel = False
                 Case MsgBoxResult.Cancel
@@ -222,7 +222,7 @@ Public Class frm_GE_ApplicationOption
 
     Private Sub btnRemove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemove.Click
         If Not IsNothing(lstEmployeeData.SelectedValue) Then
-            If MsgBox("Are you sure to delete " & strEmployeeData & " field? ", MsgBoxStyle.YesNo, "Confirm to delete custom employee data") = MsgBoxResult.Yes Then
+            If MsgBox("Are you sure to delete " & lstEmployeeData.Text.Trim() & " field? ", MsgBoxStyle.YesNo, "Confirm to delete custom employee data") = MsgBoxResult.Yes Then
                 ' The index is captured before the refresh. After the delete, the row that
                 ' followed moves to this index. For example, deleting the 2nd of 4 rows (index 1)
                 ' renumbers the rows now at indexes 1 and 2 to SrNo 2 and 3.
