@@ -49,14 +49,14 @@ Public Class frm_GE_BaseEmployeeTreeView
     End Sub
     Private Sub ProcessLeave(ByVal sender As Object, _
 ByVal e As System.EventArgs)
-        If Not CType(sender, Control).Enabled Then
+        If CType(sender, Control).Enabled Then
             CType(sender, Control).BackColor = System.Drawing. _
               Color.FromKnownColor(Drawing.KnownColor.Window)
         End If
     End Sub
     Private Sub ProcessEnter(ByVal sender As Object, _
     ByVal e As System.EventArgs)
-        If Not CType(sender, Control).Enabled Then
+        If CType(sender, Control).Enabled Then
             CType(sender, Control).BackColor = System.Drawing. _
                          ColorTranslator.FromOle(RGB(228, 252, 249))
         End If
