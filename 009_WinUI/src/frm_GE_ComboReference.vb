@@ -13,7 +13,7 @@ Public Class frm_GE_ComboReference
     Public isSelectCompany As Boolean = False
     ''' <summary>
     ''' Shared, so every instance of this form reads and writes the same current entry id. It is set
-    ''' by a list click, reset to 0 by New, and used by both Save and Delete.
+    ''' by a list click, reset to 0 by New, by list load and after Save or Delete, and used by both.
     ''' </summary>
     Public Shared intComboID As Integer
     Private strComboType As String
@@ -42,6 +42,7 @@ Public Class frm_GE_ComboReference
                 RefreshList()
             End If
             txtReference.Clear()
+            intComboID = 0
 
             RefID = 0
         Else
@@ -70,6 +71,7 @@ Public Class frm_GE_ComboReference
         Else
             ToolStrip1.BringToFront()
             Me.pnlLocation.Visible = False
+            intComboID = 0
             RefreshList()
             Me.Height += 25
         End If
@@ -115,6 +117,7 @@ Public Class frm_GE_ComboReference
             If objComboRef.DeleteComboReference(intComboID) = True Then
                 RefreshList()
                 txtReference.Text = Nothing
+                intComboID = 0
                 RefID = 0
             Else
                 MessageBox.Show("Delete Record Not Found !", "NorlaRen", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
