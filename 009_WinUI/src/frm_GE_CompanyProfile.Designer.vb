@@ -405,7 +405,7 @@ Partial Class frm_GE_CompanyProfile
         'LLbRemove
         '
         Me.LLbRemove.AutoSize = True
-        Me.LLbRemove.Location = New System.Drawing.Point(806, 155)
+        Me.LLbRemove.Location = New System.Drawing.Point(592, 155)
         Me.LLbRemove.Name = "LLbRemove"
         Me.LLbRemove.Size = New System.Drawing.Size(47, 13)
         Me.LLbRemove.TabIndex = 57
