@@ -29,7 +29,7 @@ Public Class frm_GE_CompanyProfile
                 Case vbYes
                     ' Yes runs the same save path as the toolbar button, including its checks.
                     btnSave_Click(btnSave, New EventArgs)
-                    e.Cancel = False
+                    e.Cancel = IsSaveConfirm
                 Case vbNo
                     e.Cancel = False
                 Case vbCancel
@@ -86,6 +86,7 @@ Public Class frm_GE_CompanyProfile
         ' Filling the fields above fires the change handlers and sets the flag, so it is cleared
         ' last. Loading a row must not count as an edit.
         IsSaveConfirm = False
+        newState = False
     End Sub
 
     Private Sub LLbBrowse_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLbBrowse.LinkClicked
@@ -93,7 +94,9 @@ Public Class frm_GE_CompanyProfile
     End Sub
 
     Private Sub LLbRemove_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLbRemove.LinkClicked
+        Dim oldImg As Image = picLogo.Image
         picLogo.Image = Nothing
+        If oldImg IsNot Nothing Then oldImg.Dispose()
         IsSaveConfirm = True
     End Sub
 
@@ -165,8 +168,8 @@ Public Class frm_GE_CompanyProfile
                 CompanyID = maxID
                 newState = False
             End If
+            IsSaveConfirm = False
         End If
-        IsSaveConfirm = False
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
@@ -182,6 +185,7 @@ Public Class frm_GE_CompanyProfile
                 If objCompany.DeleteCompany(CompanyID) Then
                     MessageBox.Show("Delete Successfully", "NorlaRen", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ClearData()
+                    newState = True
                     Refresh_grdCompany()
                 Else
                     MessageBox.Show("Can't delete company because selected company is currently in use.", "NorlaRen", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -233,7 +237,7 @@ Public Class frm_GE_CompanyProfile
             grdCompany.Rows(i).Cells(7).Value = IIf(IsDBNull(dtCompany.Rows(i).Item("Logo")), Nothing, dtCompany.Rows(i).Item("Logo"))
             ' The table keeps the month as 1 to 12, and the grid keeps the combo index 0 to 11. A
             ' null month shows as Jan. March is stored as 3 and held here as 2.
-            grdCompany.Rows(i).Cells(8).Value = IIf(IsDBNull(dtCompany.Rows(i).Item("BudgetStart")), 0, dtCompany.Rows(i).Item("BudgetStart") - 1)
+            grdCompany.Rows(i).Cells(8).Value = If(IsDBNull(dtCompany.Rows(i).Item("BudgetStart")), 0, dtCompany.Rows(i).Item("BudgetStart") - 1)
             grdCompany.Rows(i).Cells(9).Value = dtCompany.Rows(i).Item("Sunday")
             grdCompany.Rows(i).Cells(10).Value = dtCompany.Rows(i).Item("Monday")
             grdCompany.Rows(i).Cells(11).Value = dtCompany.Rows(i).Item("Tuesday")
@@ -324,7 +328,9 @@ Public Class frm_GE_CompanyProfile
                 ' Image.FromFile keeps the file open for the life of the image. On a bad file, the
                 ' previous logo and the unsaved flag stay as they were.
                 Img = Image.FromFile(OFDLogo.FileName)
+                Dim oldImg As Image = picLogo.Image
                 ShowPicture(Img)
+                If oldImg IsNot Nothing Then oldImg.Dispose()
                 IsSaveConfirm = True
             Catch ex As Exception
                 MsgBox("Invalid Picture.  Err:" & ex.Message, MsgBoxStyle.Critical, "NorlaRen")
