@@ -22,14 +22,16 @@ Public Class frm_IO_AttendanceMessage
             Exit Sub
         End If
         ' Ends the row's edit so the change counts in dt.GetChanges when saving.
-        dt.Rows(e.RowIndex).EndEdit()
+        Dim drv As DataRowView = TryCast(grd.Rows(e.RowIndex).DataBoundItem, DataRowView)
+        If drv IsNot Nothing Then drv.Row.EndEdit()
     End Sub
 
     Private Sub tmnuPast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmnuPast.Click
         If grd.SelectedCells.Count > 0 Then
             For I As Integer = 0 To grd.SelectedCells.Count - 1
                 grd.SelectedCells(I).Value = PastVal
-                dt.Rows(grd.SelectedCells(I).RowIndex).EndEdit()
+                Dim drv As DataRowView = TryCast(grd.Rows(grd.SelectedCells(I).RowIndex).DataBoundItem, DataRowView)
+                If drv IsNot Nothing Then drv.Row.EndEdit()
             Next
         End If
     End Sub
@@ -38,7 +40,8 @@ Public Class frm_IO_AttendanceMessage
         If grd.SelectedCells.Count > 0 Then
             For I As Integer = 0 To grd.SelectedCells.Count - 1
                 grd.SelectedCells(I).Value = ""
-                dt.Rows(grd.SelectedCells(I).RowIndex).EndEdit()
+                Dim drv As DataRowView = TryCast(grd.Rows(grd.SelectedCells(I).RowIndex).DataBoundItem, DataRowView)
+                If drv IsNot Nothing Then drv.Row.EndEdit()
             Next
         End If
     End Sub
@@ -46,7 +49,7 @@ Public Class frm_IO_AttendanceMessage
     Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
         If grd.SelectedCells.Count > 0 Then
             ' Only the first selected cell is kept; Paste writes it to every selected cell.
-            PastVal = CStr(grd.SelectedCells(0).Value)
+            PastVal = Convert.ToString(grd.SelectedCells(0).Value)
         End If
     End Sub
 
