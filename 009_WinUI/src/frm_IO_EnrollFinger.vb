@@ -45,7 +45,8 @@ Public Class frm_IO_EnrollFinger
         If (Not objTimeRecorder Is Nothing) Then
             objTimeRecorder.DisConnectDevice()
             objTimeRecorder = Nothing
-        ElseIf (Not objUSBScanner Is Nothing) Then
+        End If
+        If (Not objUSBScanner Is Nothing) Then
             If (objUSBScanner.FinalizeScanner() = "Success") Then
                 objUSBScanner.StopIdentification()
                 objUSBScanner = Nothing
@@ -277,7 +278,7 @@ Public Class frm_IO_EnrollFinger
     End Sub
     ''' <summary>
     ''' Connects or disconnects depending on ConnectType. Returns the caption the connect button
-    ''' should show next: "Disconnect" after a successful connect, otherwise "Connect".
+    ''' should show next: "Disconnect" after a successful connect or a failed disconnect, otherwise "Connect".
     ''' </summary>
     Private Function DevicesConnectDisConnect(ByVal DeviceType As String, ByVal DeviceName As String, ByVal ConnectType As String) As String
         Dim ReturnMessage As String = "Connect"
@@ -334,6 +335,7 @@ Public Class frm_IO_EnrollFinger
                     btnConnect.Text = "Connect"
                     DisableEnablePic()
                 Else
+                    ReturnMessage = "Disconnect"
                     MsgBox("Fail to disconnect device", MsgBoxStyle.Critical, "Device Management")
                 End If
             End If
