@@ -55,7 +55,7 @@ Public Class frm_TA_AddBreakTime
             frm_TA_ShiftPolicy.isIncludeWorkingHour = chkInclude.Checked
             ' Round-tripping through ToShortTimeString drops the date and seconds, so only the
             ' hour and minute of each picker count.
-            frm_TA_ShiftPolicy.BreakTime = TimeDiff(CDate(Me.dtpBreakOut.Value.ToShortTimeString), CDate(Me.dtpBreakIn.Value.ToShortTimeString), DateInterval.Minute)
+            frm_TA_ShiftPolicy.BreakTime = Math.Round(TimeDiff(CDate(Me.dtpBreakOut.Value.ToShortTimeString), CDate(Me.dtpBreakIn.Value.ToShortTimeString), DateInterval.Minute) / 60, 2)
 
         End If
         isNew = False

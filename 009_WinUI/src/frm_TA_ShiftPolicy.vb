@@ -15,7 +15,7 @@ Public Class frm_TA_ShiftPolicy
 
     ''' <summary>Set by frm_TA_AddBreakTime for the break it added or changed.</summary>
     Public isIncludeWorkingHour As Boolean
-    ''' <summary>Set by frm_TA_AddBreakTime: the length of the break it added (minutes) or changed (hours).</summary>
+    ''' <summary>Set by frm_TA_AddBreakTime: the length of the break it added or changed, in hours.</summary>
     Public BreakTime As Double
 #End Region
 
