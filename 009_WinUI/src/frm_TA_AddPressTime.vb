@@ -127,7 +127,7 @@ Public Class frm_TA_AddPressTime
     Private Sub dgEmpList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgEmpList.KeyDown
         If e.KeyCode = Keys.Delete Then
             ' The placeholder row cannot be removed.
-            If Not dgEmpList.SelectedRows(0) Is Nothing And dgEmpList.SelectedRows(0).Index <> dgEmpList.Rows.Count - 1 Then
+            If dgEmpList.SelectedRows.Count > 0 AndAlso dgEmpList.SelectedRows(0).Index <> dgEmpList.Rows.Count - 1 Then
                 dgEmpList.Rows.Remove(dgEmpList.SelectedRows(0))
             End If
         End If
@@ -162,8 +162,8 @@ Public Class frm_TA_AddPressTime
             If dgPressTimeList.Rows.Count <= 0 Then Exit Sub
             If Not dgPressTimeList.SelectedRows(0) Is Nothing Then
                 dgPressTimeList.Rows.Remove(dgPressTimeList.SelectedRows(0))
-                ' With no rows left there is nothing to overwrite, so the next add must append.
-                If dgPressTimeList.Rows.Count <= 0 Then isEdit = False
+                ' The removed row can no longer be overwritten, so the next add must append.
+                isEdit = False
             End If
         End If
     End Sub
