@@ -67,33 +67,34 @@ L0:
     Public Function Export(ByVal DataGridView As DataGridView, Optional ByVal argIsDutyRoster As Boolean = False) As Boolean
         Dim strTargetFile As String = ""
         Try
-            Dim dlg As New SaveFileDialog
-            dlg.Filter = "Excel Files (*.xls)|*.xls|Text Files (*.txt)|*.txt"
-            dlg.FileName = strEmployeeName + "_AttendanceDetail"
-            If dlg.ShowDialog = DialogResult.OK Then
-                strTargetFile = dlg.FileName
-                If strTargetFile = "" Then
-                    MsgBox("You need choose a file path to save!", MsgBoxStyle.Critical, "Attendance Manager")
+            Using dlg As New SaveFileDialog
+                dlg.Filter = "Excel Files (*.xls)|*.xls|Text Files (*.txt)|*.txt"
+                dlg.FileName = strEmployeeName + "_AttendanceDetail"
+                If dlg.ShowDialog = DialogResult.OK Then
+                    strTargetFile = dlg.FileName
+                    If strTargetFile = "" Then
+                        MsgBox("You need choose a file path to save!", MsgBoxStyle.Critical, "Attendance Manager")
+                        Return False
+                    End If
+                Else
                     Return False
                 End If
-            Else
-                Return False
-            End If
-            ' FilterIndex is 1-based and follows the order of the filter string, so reordering the
-            ' filter must also change these branches.
-            If dlg.FilterIndex = 1 Then
-                ' Appends the extension when the typed name lacks it, e.g.
-                ' "Smith_AttendanceDetail" becomes "Smith_AttendanceDetail.xls".
-                If Not strTargetFile.EndsWith(".xls", StringComparison.OrdinalIgnoreCase) Then
-                    strTargetFile = strTargetFile & ".xls"
+                ' FilterIndex is 1-based and follows the order of the filter string, so reordering the
+                ' filter must also change these branches.
+                If dlg.FilterIndex = 1 Then
+                    ' Appends the extension when the typed name lacks it, e.g.
+                    ' "Smith_AttendanceDetail" becomes "Smith_AttendanceDetail.xls".
+                    If Not strTargetFile.EndsWith(".xls", StringComparison.OrdinalIgnoreCase) Then
+                        strTargetFile = strTargetFile & ".xls"
+                    End If
+                    Return objExcel.ExportToExcel(DataGridView, strTargetFile)
+                ElseIf dlg.FilterIndex = 2 Then
+                    If Not strTargetFile.EndsWith(".txt", StringComparison.OrdinalIgnoreCase) Then
+                        strTargetFile = strTargetFile & ".txt"
+                    End If
+                    Return objExcel.ExportToTXT(DataGridView, strTargetFile, False)
                 End If
-                Return objExcel.ExportToExcel(DataGridView, strTargetFile)
-            ElseIf dlg.FilterIndex = 2 Then
-                If Not strTargetFile.EndsWith(".txt", StringComparison.OrdinalIgnoreCase) Then
-                    strTargetFile = strTargetFile & ".txt"
-                End If
-                Return objExcel.ExportToTXT(DataGridView, strTargetFile, False)
-            End If
+            End Using
         Catch ex As Exception
             Return False
         End Try
