@@ -34,6 +34,7 @@ Public Class frm_TA_HolidaySetup
             If i = vbYes Then
                 e.Cancel = False
                 Call btnSave_Click(btnSave, New System.EventArgs)
+                e.Cancel = IsSaveConfirm
             ElseIf i = vbNo Then
                 e.Cancel = False
             ElseIf i = vbCancel Then
@@ -97,9 +98,9 @@ Public Class frm_TA_HolidaySetup
                 ' Only rows with both a date and a description are added once the columns exist.
                 ' The first fill above adds every returned row.
                 If dt.Rows(i)("GDate").ToString <> "" And dt.Rows(i)("Description") <> "" Then
-                    grd.Rows.Add()
-                    grd.Rows(i).Cells("GDate").Value = dt.Rows(i)("GDate")
-                    grd.Rows(i).Cells("Description").Value = dt.Rows(i)("Description")
+                    Dim r As Integer = grd.Rows.Add()
+                    grd.Rows(r).Cells("GDate").Value = dt.Rows(i)("GDate")
+                    grd.Rows(r).Cells("Description").Value = dt.Rows(i)("Description")
                 End If
             Next
         End If
@@ -136,8 +137,8 @@ Public Class frm_TA_HolidaySetup
             ' Clears the entry fields and the unsaved-changes flag before the grid is reloaded.
             btnNew_Click(sender, e)
             Call RefreshGrid(SelectedYear)
+            IsSaveConfirm = False
         End If
-        IsSaveConfirm = False
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
