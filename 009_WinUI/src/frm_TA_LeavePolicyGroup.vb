@@ -21,8 +21,8 @@ Public Class frm_TA_LeavePolicyGroup
             If Result = MsgBoxResult.Cancel Then
                 e.Cancel = True
             ElseIf Result = MsgBoxResult.Yes Then
-                ' The save runs while the form is still open, and the close then goes ahead.
-                e.Cancel = False : btnSave_Click(btnSave, New System.EventArgs)
+                ' The save runs while the form is still open, and the close goes ahead only if it succeeded.
+                e.Cancel = False : btnSave_Click(btnSave, New System.EventArgs) : e.Cancel = IsSaveConfirm
             ElseIf Result = MsgBoxResult.No Then
                 e.Cancel = False
             End If
@@ -66,7 +66,7 @@ Public Class frm_TA_LeavePolicyGroup
         MessageBox.Show("Save Successfully", "NorlaRen", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         If chkDefault.Checked Then
-            PloicygrouID = objLPolicyGroup.SaveLeavePolicyGroup(LPolicyGroupInfo)
+            PloicygrouID = LeavePolicyGroupID
             If LeavePolicyGroupID > 0 Then
                 If objLPolicyGroup.MakeDefaultPolicyGroup(PloicygrouID) Then
                     btnNew_Click(sender, e)
@@ -95,6 +95,7 @@ Public Class frm_TA_LeavePolicyGroup
                     btnNew_Click(sender, e)
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "NorlaRen")
             End Try
         End If
     End Sub
@@ -109,6 +110,7 @@ Public Class frm_TA_LeavePolicyGroup
     End Sub
 
     Private Sub grdview_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdview.CellClick
+        If e.RowIndex < 0 OrElse grdview.CurrentRow Is Nothing Then Exit Sub
 
 
         ' Cells 0 and 1 are LeavePolicyGroupID and Description, in the order Refresh_View adds its
@@ -154,6 +156,7 @@ Public Class frm_TA_LeavePolicyGroup
             ' Only leave types ticked as Available get a policy row.
             If grdLeavePolicyGroup.Rows(i).Cells(0).Value Then
 
+                LPolicyInfo = New CommonInfo.TimeAttendance.LeavePolicyInfo
                 LPolicyInfo.LeavePolicyGroupID = LeavePolicyGroupID
                 LPolicyInfo.LeaveID = grdLeavePolicyGroup.Rows(i).Cells("colLeaveID").Value
 
