@@ -53,11 +53,11 @@ Public Class frm_TA_LeaveType
                 ' this screen use that ID.
                 maxID = BLTimeAttendance.Leave.Leave.maxID
                 LID = maxID
+                IsSaveConfirm = False
             End If
         End If
-        ' This flag is cleared even after a duplicate or an empty result, so closing the form will
-        ' not ask about those changes.
-        IsSaveConfirm = False
+        ' This flag is cleared only after a successful save, so closing the form will still
+        ' ask about changes after a duplicate or an empty result.
     End Sub
    
     Private Function ValidateData() As Boolean
@@ -89,6 +89,7 @@ Public Class frm_TA_LeaveType
     End Function
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim result As Integer
+        If LID = 0 Then Exit Sub
         result = MessageBox.Show("Sure you want to delete this record !  ", "NorlaRen", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
         ' The value 2 is Cancel.
         If result = 2 Then Exit Sub
@@ -119,6 +120,7 @@ Public Class frm_TA_LeaveType
             If ask = 6 Then
                 e.Cancel = False
                 btnSave_Click(Me.btnSave, New System.EventArgs)
+                If IsSaveConfirm = True Then e.Cancel = True
             ElseIf ask = 7 Then
                 e.Cancel = False
             ElseIf ask = 2 Then
