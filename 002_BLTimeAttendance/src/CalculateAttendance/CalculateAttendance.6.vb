@@ -201,7 +201,6 @@ Namespace CalculateAttendance
 
                     bInTimeExist = False
                     While (iLogIndex < dtbLogFilter.Rows.Count) AndAlso (dtbLogFilter.Rows(iLogIndex)("Press_Time") < rDutyRoster("NextDutyIn"))
-                        bInTimeExist = True
                         If bIsBanHangMode Then
 
                             ' nhung log khong anh huong khoảng thời gian tinh gio lam
@@ -234,6 +233,7 @@ Namespace CalculateAttendance
                                 dtmTimeIn = dtbLogFilter.Rows(iLogIndex)("Press_Time")
                             End If
                         End If
+                        bInTimeExist = True
                         dLeaveDay = rDutyRoster("LeaveDay")
                         dOffDay = rDutyRoster("OffDay")
 
@@ -298,9 +298,9 @@ Namespace CalculateAttendance
                         End If
                         iLogIndex += 1
                     End While
-                    ' An in time left without an out time still gets a row, with no OutTime and no
-                    ' WorkingHours.
-                    If dtmTimeIn.HasValue Then
+                    ' A time left without its pair still gets a row, with no WorkingHours and
+                    ' only the time it has.
+                    If dtmTimeIn.HasValue Or dtmTimeOut.HasValue Then
 
                         rOutPut = dtbResult.NewRow
                         rOutPut("Date") = Format(rDutyRoster("ShiftDate"), DateFormat)
@@ -325,19 +325,19 @@ Namespace CalculateAttendance
                         If ((dLeaveDay + dOffDay) < 1) And ((dLeaveDay + dOffDay) > 0) Then
                             rOutPut("IntendedHours") = CLng(dWorkingHours) \ 2
                         End If
-                        rOutPut("InTime") = Format(dtmTimeIn, TimeFormat)
-
+                        If dtmTimeIn.HasValue Then rOutPut("InTime") = Format(dtmTimeIn, TimeFormat)
+                        If dtmTimeOut.HasValue Then rOutPut("OutTime") = Format(dtmTimeOut, TimeFormat)
                         rOutPut("AttendanceDay") = dAttendanceDay
                         rOutPut("AbsentDay") = dAbsentDay
                         rOutPut("OffDay") = dOffDay
                         rOutPut("LeaveDay") = dLeaveDay
                         dtbResult.Rows.Add(rOutPut)
                         dtmTimeIn = Nothing
+                        dtmTimeOut = Nothing
                     End If
 
 
-                    ' This row is only for a shift with no log in its window. A shift whose window
-                    ' holds logs but no in time adds no row.
+                    ' This row is only for a shift with no log of its own in its window.
                     If bInTimeExist = False Then
                         dLeaveDay = rDutyRoster("LeaveDay")
                         dOffDay = rDutyRoster("OffDay")
