@@ -64,6 +64,7 @@ Partial Public Class CalculateAttendance
 
                     dtTemp2 = New DataTable
                     IntendHour = 0
+                    DutyTime = ""
 
                     ' Rows must come in ascending CalculatedDate order, starting no earlier than
                     ' FromDate. IndexFollowing only moves forward, so a row dated before mDate is

@@ -98,12 +98,13 @@ Partial Public Class CalculateAttendance
                     objDataRow = objTableEmp.NewRow
                     dtOT = New DataTable
                     dblAttOffDayLeaveDay = 0
+                    DutyTime = ""
 
                     ' The walk assumes the filtered view lists this employee's rows in
                     ' CalculatedDate order within the range. When a date has several rows, later
                     ' rows overwrite the earlier fields, so the output shows the last row of that
                     ' date. When a date has no row, the output row keeps only the date and
-                    ' employee fields, and DutyTime still holds the last value seen.
+                    ' employee fields.
                     While objEmployeeTable.DefaultView.Count > Index AndAlso objEmployeeTable.DefaultView.Item(Index).Item("CalculatedDate") = dtSWDateTime1
                         ' An out time earlier in the day than the in time means the shift crosses
                         ' midnight. The in time is anchored to today and the out time to tomorrow,
