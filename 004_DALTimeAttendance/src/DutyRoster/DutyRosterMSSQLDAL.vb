@@ -348,7 +348,7 @@ Public Class DutyRosterMSSQLDAL
             dbCMD = DB.GetSqlStringCommand(SQL)
             DB.AddInParameter(dbCMD, "@FromDate", DbType.Date, FromDate)
             DB.AddInParameter(dbCMD, "@ToDate", DbType.Date, ToDate)
-            DB.ExecuteReader(dbCMD)
+            DB.ExecuteNonQuery(dbCMD)
             Return True
         Catch ex As Exception
             Return False
