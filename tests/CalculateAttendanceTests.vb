@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The daily calculation (BLTimeAttendance CalculateAttendance.CalculateAttendance) on the test
 ''' database: one employee with shift CT1 08:00-17:00 (lunch 12:00-13:00 not in working hours, a
-''' late rule DutyIn..InTime and an OT rule DutyOut..OutTime, both in minutes) from Monday
+''' late rule DutyIn..InTime and an OT rule DutyOut..OutTime, both in minutes, and the OT rule in
+''' hours rounded up to whole hours) from Monday
 ''' 3 March 2031 to Thursday 6 March 2031: a day with punches 08:12, 12:05, 12:50 and 18:30, a
 ''' full leave day, an absent day and an off day. The fixture writes its own rows (employees
 ''' 9701 and 9702) and runs the calculation once.
@@ -43,6 +44,8 @@ Public Class CalculateAttendanceFixture
                 "VALUES (@FormulaID, @Description, 'DutyIn', 0, 'InTime', 0, 0, 0, NULL, 0, 3, 0, @ShiftID, 1, 0, 0)", "@FormulaID", 9701, "@Description", "Test Late", "@ShiftID", intShiftID)
         Execute(DB, "INSERT INTO tb_TA_AttendanceFormulaPolicy (FormulaID, Description, FromTime, AdjustFrom, ToTime, AdjustTo, AdjustAll, MaxValue, MaxReturnValue, Unit, RoundType, RoundValue, ShiftID, FormulaType, isDefault, IncludeInHoliday) " & _
                 "VALUES (@FormulaID, @Description, 'DutyOut', 0, 'OutTime', 0, 0, 0, NULL, 0, 3, 0, @ShiftID, 3, 0, 0)", "@FormulaID", 9702, "@Description", "Test OT", "@ShiftID", intShiftID)
+        Execute(DB, "INSERT INTO tb_TA_AttendanceFormulaPolicy (FormulaID, Description, FromTime, AdjustFrom, ToTime, AdjustTo, AdjustAll, MaxValue, MaxReturnValue, Unit, RoundType, RoundValue, ShiftID, FormulaType, isDefault, IncludeInHoliday) " & _
+                "VALUES (@FormulaID, @Description, 'DutyOut', 0, 'OutTime', 0, 0, 0, NULL, 1, 0, 60, @ShiftID, 3, 0, 0)", "@FormulaID", 97003, "@Description", "Test OT Hours", "@ShiftID", intShiftID)
         Execute(DB, "INSERT INTO tb_TA_BreakTimePolicy (BreakTimeID, Description, BreakOut, BreakIn, Alert, IncludeInWorkingHour, ShiftID) VALUES (@BreakTimeID, @Description, '12:00', '13:00', 0, 0, @ShiftID)", _
                 "@BreakTimeID", 9701, "@Description", "Test Lunch", "@ShiftID", intShiftID)
 
@@ -185,6 +188,8 @@ Public Class CalculateAttendanceTests
         Assert.Equal(1.0, CDbl(dtSummary.Rows(0)("Absent")))
         Assert.Equal(12.0, CDbl(dtSummary.Rows(0)("Late_Min")))
         Assert.Equal(90.0, CDbl(dtSummary.Rows(0)("OT_Min")))
+        ' 90 minutes rounded up to blocks of 60 are 2 hours.
+        Assert.Equal(2.0, CDbl(dtSummary.Rows(0)("OT_Hour")))
         Assert.Equal(618.0, CDbl(dtSummary.Rows(0)("WorkingHour")))
     End Sub
 

@@ -62,7 +62,7 @@ Public Class DeviceTests
     End Function
 
     ''' <summary>Saves an application option as System > Application Options does; returns its old value.</summary>
-    Private Shared Function SetOption(ByVal KeyName As String, ByVal KeyValue As String) As String
+    Friend Shared Function SetOption(ByVal KeyName As String, ByVal KeyValue As String) As String
         Dim objOption As New BLGeneral.ApplicationOption.ApplicationOption
         Dim strOld As String = CStr(objOption.GetApplicationOptionByKeyName(KeyName, "admin"))
         Dim objInfo As New CommonInfo.General.ApplicationOptionInfo

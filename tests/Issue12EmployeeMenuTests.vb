@@ -258,6 +258,10 @@ Public Class Issue12EmployeeMenuTests
         objLeave.SaveLeave(New CommonInfo.TimeAttendance.LeaveInfo With {.Desc = "Leave " & Guid.NewGuid().ToString("N").Substring(0, 8), .ShortCode = "LV"})
         Dim intLeaveID As Integer = BLTimeAttendance.Leave.Leave.maxID
         objGroup.SaveLeavePolicy(New CommonInfo.TimeAttendance.LeavePolicyInfo With {.LeavePolicyGroupID = intGroupID, .LeaveID = intLeaveID, .MaxDay = 14})
+        ' A second leave whose name holds an apostrophe gets its columns after the first one.
+        Dim strQuotedName As String = "Mother's Day " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        objLeave.SaveLeave(New CommonInfo.TimeAttendance.LeaveInfo With {.Desc = strQuotedName, .ShortCode = "MD"})
+        objGroup.SaveLeavePolicy(New CommonInfo.TimeAttendance.LeavePolicyInfo With {.LeavePolicyGroupID = intGroupID, .LeaveID = BLTimeAttendance.Leave.Leave.maxID, .MaxDay = 3})
         Dim intEmployeeID As Integer = NewEmployee("Leave Employee")
         Dim objPolicy As New CommonInfo.TimeAttendance.EmployeePolicyInfo With {.EmployeeID = intEmployeeID, .ShiftID = 1, .LeavePolicyGroupID = intGroupID}
         objPolicy.Sunday = -3 : objPolicy.Monday = -3 : objPolicy.Tuesday = -3 : objPolicy.Wednesday = -3 : objPolicy.Thursday = -3 : objPolicy.Friday = -3 : objPolicy.Saturday = -3
@@ -276,6 +280,7 @@ Public Class Issue12EmployeeMenuTests
         ' Columns: code, name, then hidden EmployeeID, ..., the leave's balance at 5 and its LeaveID header at 6.
         Dim grCell As DataGridViewCell = grdBalance.Rows(RowOf(grdBalance, 2, intEmployeeID)).Cells(5)
         Assert.Equal(CStr(intLeaveID), grdBalance.Columns(6).HeaderText)
+        Assert.Equal(strQuotedName, grdBalance.Columns(7).HeaderText)
         Assert.Equal(7.5D, CDec(grCell.Value))
 
         grdBalance.CurrentCell = grCell

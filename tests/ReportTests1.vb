@@ -190,6 +190,14 @@ Public Class ReportTests1
     End Sub
 
     <Fact>
+    Public Sub CalendarsOfAMonthEndingOnSundayCloseItsLastWeekOnce()
+        ' 31 October 2032 is a Sunday: that week ends the month, and no empty row follows it.
+        For Each frmReport As Form In New Form() {New WinUI.frm_TA_RptDutyRoster_Calender, New WinUI.frm_TA_RptLeaveTaken}
+            Assert.DoesNotContain(ViewReport(frmReport, ToDate:=New Date(2032, 10, 31)).Rows.Cast(Of DataRow), Function(dr) IsDBNull(dr("GroupBy")))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub LeaveBalanceTakesTheLeaveTaken()
         Dim dtReport As DataTable = ViewReport(New WinUI.frm_TA_RptLeaveBalance)
         Assert.Equal(13.0, CDbl(FirstRow(dtReport, "EmployeeID = 9801")("LeaveBalance")))

@@ -80,6 +80,25 @@ Public Class ReportTests2
     End Sub
 
     <Fact>
+    Public Sub AnOutPunchWithoutAnInKeepsItsShiftInTheInOutReports()
+        ' In In/Out mode employee 9702 forgets to punch in on Monday and punches out at 17:05.
+        Dim DB As Microsoft.Practices.EnterpriseLibrary.Data.Database = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase()
+        CalculateAttendanceFixture.Execute(DB, "INSERT INTO tb_IOTA_EmployeeLog (EmployeeID, Press_Time, MachineID, Is_In, Inactive) VALUES (@EmployeeID, @Press_Time, 0, @Is_In, 0)", _
+                                           "@EmployeeID", CalculateAttendanceFixture.CancelEmployeeID, "@Press_Time", New Date(2031, 3, 3, 17, 5, 0), "@Is_In", False)
+        Dim strInOutMode As String = DeviceTests.SetOption("InOutMode", "1")
+        Try
+            For Each frmReport As Form In New Form() {New WinUI.frm_TA_RptWorkingHourByInOut, New WinUI.frm_TA_RptWorkingHourAndOTByDailyReport}
+                Dim drMonday As DataRow = ViewReport(frmReport, CalculateAttendanceFixture.CancelEmployeeID).Rows(0)
+                Assert.Equal(New TimeSpan(17, 5, 0), CDate(drMonday("OutTime")).TimeOfDay)
+                Assert.Equal(1.0, CDbl(drMonday("AttendanceDay")))
+            Next
+        Finally
+            DeviceTests.SetOption("InOutMode", strInOutMode)
+            CalculateAttendanceFixture.Execute(DB, "DELETE FROM tb_IOTA_EmployeeLog WHERE EmployeeID = @EmployeeID", "@EmployeeID", CalculateAttendanceFixture.CancelEmployeeID)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WorkingHourAndOTCountsEachDaysBreakOnce()
         Dim dtReport As DataTable = ViewReport(New WinUI.frm_TA_RptWorkingHourAndOT)
         Assert.Equal(573.0, CDbl(dtReport.Rows(0)("WorkingHours")))
