@@ -1,5 +1,5 @@
 ''' <summary>
-''' The Company Policy menu (issue 11) through its forms on the tests' database: Shift Policy with
+''' The Company Policy menu through its forms on the tests' database: Shift Policy with
 ''' a break added through frm_TA_AddBreakTime and a formula rule, Leave Type and Leave Policy. Each
 ''' test makes its own rows (codes from a new Guid) and a MessageBoxAnswerer answers the forms'
 ''' message boxes.

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The Device menu (issue 17) on the stand-in devices: Time Recorder Utilities, Enroll Employee,
+''' The Device menu on the stand-in devices: Time Recorder Utilities, Enroll Employee,
 ''' Attendance Message and the Online Attendance kiosk, through the forms' code or the BLDevice
 ''' classes as the forms call them. Each test makes its own employees and machine (an address of its
 ''' own), keeps its device files and scanner finger in a temp folder, and puts its recorder punches

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Public Holiday Setup and the Duty Roster (issue 13) through their forms on the tests' database,
+''' Public Holiday Setup and the Duty Roster through their forms on the tests' database,
 ''' in 2035 and 2036 (the other tests use 2030 to 2034). A MessageBoxAnswerer answers the forms'
 ''' message boxes.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The program's start (issue 9) through WinUI's own classes on the tests' database: mdiMain's Load
+''' The program's start through WinUI's own classes on the tests' database: mdiMain's Load
 ''' shows the splash, whose timer asks for the log-in (SubMain.Login and frm_GE_Login); then the
 ''' menus are filtered for the user and a form opened in the window puts the demo licence in the
 ''' title. A LoginDriver fills the modal log-in as a person would.

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The System menu's jobs through their forms' own code (issue 10): company profile, application
+''' The System menu's jobs through their forms' own code: company profile, application
 ''' options, database maintenance, user levels, users with log-on and log-off, the licence and the
 ''' event viewer. The forms run on the test display; DialogAnswerer answers their message boxes,
 ''' input boxes and the log-in form as a user would. The forms' controls are Friend, so they are

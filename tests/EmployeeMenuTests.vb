@@ -1,11 +1,11 @@
 ''' <summary>
-''' The Employee menu (issue 12) driven through WinUI's own forms as a person uses them: Employee
+''' The Employee menu driven through WinUI's own forms as a person uses them: Employee
 ''' Setup with its reference list and print, the import check, Employee Policy, Auto Shift
 ''' Assignment, Opening Leave Balance and Reactive Resigned Employee. Paths that end in a message
 ''' box are left out; where a form's Save ends in one, the form's own data is saved through the
 ''' business class the form calls. Each test makes its own employees, shifts and leave types.
 ''' </summary>
-Public Class Issue12EmployeeMenuTests
+Public Class EmployeeMenuTests
 
     Private Const ANY_MEMBER As System.Reflection.BindingFlags = System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance
 

@@ -142,7 +142,7 @@ Public Class CalculatedAttendanceExportTests
 
     <Fact>
     Public Sub ExportWritesTheCalculatedDaysAsText()
-        Dim strFile As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "Issue14_AttendanceDetail.txt")
+        Dim strFile As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "AttendanceEditor_AttendanceDetail.txt")
         Using frmResult As New WinUI.frm_TA_CalculatedAttendanceByEmployee(CalculateAttendanceFixture.EmployeeID, CalculateAttendanceFixture.FromDate, _
                                                                             CalculateAttendanceFixture.ToDate, "Calculation Test")
             frmResult.Show()

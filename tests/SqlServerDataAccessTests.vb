@@ -1,9 +1,9 @@
 ''' <summary>
-''' The SQL Server data layers of 004 on the SQL Server stand-in (issue 4), through the DAL classes
+''' The SQL Server data layers of 004 on the SQL Server stand-in, through the DAL classes
 ''' as Factory.Instance hands them out: what the T-SQL gives back beyond what DataAccessTests checks.
 ''' Own rows are in 2037; the calculated days are CalculateAttendanceFixture's.
 ''' </summary>
-Public Class Issue04DataAccessTests
+Public Class SqlServerDataAccessTests
     Implements IClassFixture(Of CalculateAttendanceFixture)
 
     ''' <summary>

@@ -1,8 +1,8 @@
 ''' <summary>
-''' Import from Excel (issues 24 and 27): an .xls opened through frm_GE_ImportEmployee's own open
+''' Import from Excel: an .xls opened through frm_GE_ImportEmployee's own open
 ''' dialog, mapped through the row-0 lists, checked and imported.
 ''' </summary>
-Public Class Issue24ImportExcelTests
+Public Class ImportExcelTests
 
     Private Const ANY_MEMBER As System.Reflection.BindingFlags = System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance
 

@@ -1,12 +1,12 @@
 ''' <summary>
-''' The Report menu's attendance, working-hour, break-time and graph reports (issue 16) on the days
+''' The Report menu's attendance, working-hour, break-time and graph reports on the days
 ''' CalculateAttendanceFixture calculates for employee 9701: Monday worked (08:12, 12:05, 12:50,
 ''' 18:30; late 12, OT 90 minutes; lunch 12:00-13:00 not in working hours), Tuesday leave,
 ''' Wednesday absent, Thursday off. Each report is viewed through its form as the menu opens it:
 ''' the employee is checked in the tree, the dates are set and View is pressed; the test reads the
 ''' table the form hands to the report viewer (rows in date order).
 ''' </summary>
-Public Class ReportTests2
+Public Class AttendanceReportTests
     Implements IClassFixture(Of CalculateAttendanceFixture)
 
     Public Sub New(ByVal fixture As CalculateAttendanceFixture)
@@ -30,7 +30,7 @@ Public Class ReportTests2
             Next
             CType(frmReport.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items("tspView").PerformClick()
 
-            Return ReportTests1.ShownTable(frmReport)
+            Return RosterAndLeaveReportTests.ShownTable(frmReport)
         Finally
             frmReport.Close()
         End Try
@@ -42,7 +42,7 @@ Public Class ReportTests2
         Assert.Equal(90.0, CDbl(ViewReport(New WinUI.frm_TA_RptAttendanceSummaryReport).Rows(0)("OT_Min")))
         Dim frmValue As New WinUI.frm_TA_RptAttendanceValueByEmployee
         Dim lstShown As New List(Of Object)
-        AddHandler frmValue.FormClosing, Sub() lstShown.AddRange(ReportTests1.ShownValues(frmValue))
+        AddHandler frmValue.FormClosing, Sub() lstShown.AddRange(RosterAndLeaveReportTests.ShownValues(frmValue))
         Assert.Equal(1.0, CDbl(ViewReport(frmValue).Rows(2)("Absent")))
         ' The shift's formula columns (late 12, OT 90 minutes) show in the viewer.
         Assert.Contains(12.0, lstShown)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Report menu, part 1 (issue 15): employees 9801 and 9802 work shift RT1 08:00-17:00 every day
+''' Report menu, part 1: employees 9801 and 9802 work shift RT1 08:00-17:00 every day
 ''' (leave policy group "Report Test Group": leave RTL, 14 days, no carry); 9803 resigned on
 ''' Tuesday 2 March 2032. The saved roster gives 9801 a full day of RTL on Tuesday 2 March and 9802
 ''' a day off on Wednesday 3 March; 9801 punched in at 08:05 and out at 17:10 on Monday 1 March.
@@ -61,7 +61,7 @@ End Class
 ''' employees are checked in the tree, the dates set and View pressed; the test reads the table the
 ''' form hands to the report viewer, and checks the viewer shows every field of the .rdlc.
 ''' </summary>
-Public Class ReportTests1
+Public Class RosterAndLeaveReportTests
     Implements IClassFixture(Of ReportTestsFixture)
 
     Public Sub New(ByVal fixture As ReportTestsFixture)
