@@ -1,5 +1,5 @@
 ''' <summary>
-''' The general business classes of 007 on the test database: application options, the company
+''' The general business classes of BLGeneral on the test database: application options, the company
 ''' profile and the licence state. (MenuBuilder.UserMenuLevelCheck is tested in UserManagementTests.)
 ''' </summary>
 Public Class BLGeneralTests

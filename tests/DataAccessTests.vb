@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The data layers on the test database, reached as the program reaches them: the business classes
-''' of 002 and 007, Factory.Instance of 004, and the DAL classes of DALGeneral, 003 and 006. Each test
-''' makes its own employees, shifts and dates (March 2032 onward), so the tests run in any order.
+''' of BLTimeAttendance and BLGeneral, Factory.Instance of DALTimeAttendance, and the DAL classes of
+''' DALGeneral, DALDevice and DALGeneralEmployee. Each test makes its own employees, shifts and dates
+''' (March 2032 onward), so the tests run in any order.
 ''' </summary>
 Public Class DataAccessTests
 
@@ -46,7 +47,7 @@ Public Class DataAccessTests
     End Sub
 #End Region
 
-#Region "General data (DALGeneral, 006)"
+#Region "General data (DALGeneral, DALGeneralEmployee)"
     <Fact>
     Public Sub EmployeeIsSavedAndReadBackAndADuplicateCodeIsRefused()
         Dim objEmployee As New BLGeneral.Employee.Employee
@@ -129,7 +130,7 @@ Public Class DataAccessTests
     End Sub
 #End Region
 
-#Region "T-SQL batches of 004"
+#Region "T-SQL batches of DALTimeAttendance"
     <Fact>
     Public Sub NewShiftGetsItsIdentityKeyAndADuplicateCodeIsRefused()
         Dim objShift As New BLTimeAttendance.Shift.Shift

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The SQL Server data layers of 004 on the SQL Server stand-in, through the DAL classes
+''' The SQL Server data layers of DALTimeAttendance on the SQL Server stand-in, through the DAL classes
 ''' as Factory.Instance hands them out: what the T-SQL gives back beyond what DataAccessTests checks.
 ''' Own rows are in 2037; the calculated days are CalculateAttendanceFixture's.
 ''' </summary>

@@ -33,7 +33,7 @@ Module SubMain
     ''' <summary>
     ''' Shows the log-in form until a user of the database logs in or the user cancels. On log-in
     ''' it sets Global_UserID, Global_UserLevel and Global_UserLevelID, and hands the user ID to
-    ''' 002, 003 and 004, which keep their own. False when cancelled.
+    ''' BLTimeAttendance, DALDevice and DALTimeAttendance, which keep their own. False when cancelled.
     ''' </summary>
     Public Function Login() As Boolean
         Dim frmLogin As New frm_GE_Login
