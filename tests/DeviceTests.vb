@@ -1,5 +1,5 @@
 ''' <summary>
-''' The Device menu (issue 17) on the stand-in devices: Time Recorder Utilities, Enroll Employee,
+''' The Device menu on the stand-in devices: Time Recorder Utilities, Enroll Employee,
 ''' Attendance Message and the Online Attendance kiosk, through the forms' code or the BLDevice
 ''' classes as the forms call them. Each test makes its own employees and machine (an address of its
 ''' own), keeps its device files and scanner finger in a temp folder, and puts its recorder punches
@@ -62,7 +62,7 @@ Public Class DeviceTests
     End Function
 
     ''' <summary>Saves an application option as System > Application Options does; returns its old value.</summary>
-    Private Shared Function SetOption(ByVal KeyName As String, ByVal KeyValue As String) As String
+    Friend Shared Function SetOption(ByVal KeyName As String, ByVal KeyValue As String) As String
         Dim objOption As New BLGeneral.ApplicationOption.ApplicationOption
         Dim strOld As String = CStr(objOption.GetApplicationOptionByKeyName(KeyName, "admin"))
         Dim objInfo As New CommonInfo.General.ApplicationOptionInfo
