@@ -13,7 +13,8 @@ Public Class frm_GE_ComboReference
     Public isSelectCompany As Boolean = False
     ''' <summary>
     ''' Shared, so every instance of this form reads and writes the same current entry id. It is set
-    ''' by a list click, reset to 0 by New, by list load and after Save or Delete, and used by both.
+    ''' by a list click, reset to 0 by New, by list load and after Save or Delete, and used by both
+    ''' Save and Delete.
     ''' </summary>
     Public Shared intComboID As Integer
     Private strComboType As String

@@ -278,7 +278,8 @@ Public Class frm_IO_EnrollFinger
     End Sub
     ''' <summary>
     ''' Connects or disconnects depending on ConnectType. Returns the caption the connect button
-    ''' should show next: "Disconnect" after a successful connect or a failed disconnect, otherwise "Connect".
+    ''' should show next: "Disconnect" after a successful connect or a failed disconnect,
+    ''' otherwise "Connect".
     ''' </summary>
     Private Function DevicesConnectDisConnect(ByVal DeviceType As String, ByVal DeviceName As String, ByVal ConnectType As String) As String
         Dim ReturnMessage As String = "Connect"

@@ -21,7 +21,8 @@ Public Class frm_TA_LeavePolicyGroup
             If Result = MsgBoxResult.Cancel Then
                 e.Cancel = True
             ElseIf Result = MsgBoxResult.Yes Then
-                ' The save runs while the form is still open, and the close goes ahead only if it succeeded.
+                ' The save runs while the form is still open, and the close goes ahead only if it
+                ' succeeded.
                 e.Cancel = False : btnSave_Click(btnSave, New System.EventArgs) : e.Cancel = IsSaveConfirm
             ElseIf Result = MsgBoxResult.No Then
                 e.Cancel = False

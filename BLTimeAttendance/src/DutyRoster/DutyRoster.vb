@@ -139,7 +139,6 @@ Public Class DutyRoster
             Index = i
             dtReportByEmployee.DefaultView.RowFilter = Nothing
             ' Each CriEmp entry goes into the filter as a number, and row 0 is read right after.
-            ' An employee with no rows in the range gets no row in the report.
             dtReportByEmployee.DefaultView.RowFilter = "EmployeeID = " & EmpArr(Row)
             ' An employee without roster rows gets no calendar, as in MakeTimeSheetReportByEmployee.
             If dtReportByEmployee.DefaultView.Count = 0 Then Continue For

@@ -11,9 +11,9 @@ Namespace EmployeePolicy
         End Sub
 
         ''' <summary>
-        ''' Returns the holiday dates for the year. When IsNone or IsAll is set, extra rows are appended
-        ''' after the data rows, so the first column must take a number and the second a text
-        ''' caption.
+        ''' Returns the holiday dates for the year. When IsNone or IsAll is set, extra rows are
+        ''' appended after the data rows, so the first column must take a number and the second a
+        ''' text caption.
         ''' </summary>
         Public Function Retrieve_GDate(ByVal objInfo As CommonInfo.TimeAttendance.GazettesInfo, ByVal argYear As Integer, Optional ByVal IsNone As Boolean = False, Optional ByVal IsAll As Boolean = False, Optional ByVal IsMore As Boolean = False) As DataTable
             Dim dt As DataTable = New DataTable()
