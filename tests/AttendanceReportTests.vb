@@ -18,7 +18,7 @@ Public Class AttendanceReportTests
     ''' Views the report of frmReport for the fixture's days; returns the table the form handed to
     ''' the viewer, or Nothing when it handed none. Every field the .rdlc lists must show (no "#Error").
     ''' </summary>
-    Private Function ViewReport(ByVal frmReport As Form, Optional ByVal intEmployeeID As Integer = CalculateAttendanceFixture.EmployeeID) As DataTable
+    Private Function ViewReport(ByVal frmReport As Form, Optional ByVal intEmployeeID As Integer = CalculateAttendanceFixture.EmployeeID, Optional ByVal ToDate As Date = Nothing) As DataTable
         frmReport.Show()
         Try
             CType(frmReport.Controls.Find("tvLocation", True)(0), TreeView).Nodes.Find("E" & intEmployeeID, True)(0).Checked = True
@@ -26,7 +26,7 @@ Public Class AttendanceReportTests
                 CType(ctlPicker, DateTimePicker).Value = CalculateAttendanceFixture.FromDate
             Next
             For Each ctlPicker As Control In frmReport.Controls.Find("dtpToDate", True)
-                CType(ctlPicker, DateTimePicker).Value = CalculateAttendanceFixture.ToDate
+                CType(ctlPicker, DateTimePicker).Value = If(ToDate = Nothing, CalculateAttendanceFixture.ToDate, ToDate)
             Next
             CType(frmReport.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items("tspView").PerformClick()
 
@@ -100,9 +100,13 @@ Public Class AttendanceReportTests
 
     <Fact>
     Public Sub WorkingHourAndOTCountsEachDaysBreakOnce()
-        Dim dtReport As DataTable = ViewReport(New WinUI.frm_TA_RptWorkingHourAndOT)
+        ' Friday, after Thursday's off day, was not calculated: its row is empty.
+        Dim dtReport As DataTable = ViewReport(New WinUI.frm_TA_RptWorkingHourAndOT, ToDate:=CalculateAttendanceFixture.ToDate.AddDays(1))
         Assert.Equal(573.0, CDbl(dtReport.Rows(0)("WorkingHours")))
-        Assert.Equal(New Double() {60, 0, 60, 0}, dtReport.Rows.Cast(Of DataRow).Select(Function(dr) CDbl(dr("NotIncludeBreakHours"))).ToArray)
+        Assert.Equal(New Double() {60, 0, 60, 0, 0}, dtReport.Rows.Cast(Of DataRow).Select(Function(dr) CDbl(dr("NotIncludeBreakHours"))).ToArray)
+        Assert.Equal(New Double() {0, 1, 0, 0, 0}, dtReport.Rows.Cast(Of DataRow).Select(Function(dr) CDbl(dr("LeaveDay"))).ToArray)
+        Assert.Equal(New Double() {0, 0, 0, 1, 0}, dtReport.Rows.Cast(Of DataRow).Select(Function(dr) CDbl(dr("OffDay"))).ToArray)
+        Assert.Equal(New Double() {240, 0, 240, 0, 0}, dtReport.Rows.Cast(Of DataRow).Select(Function(dr) CDbl(dr("AtLeastWorkingHours"))).ToArray)
     End Sub
 
     <Fact>

@@ -229,6 +229,25 @@ Public Class DataAccessTests
         Assert.Equal(intNightShiftID, objShiftTime.ShiftID)
         Assert.Equal(New Date(2032, 3, 16, 20, 0, 0), objShiftTime.DutyIn.Value)
         Assert.Equal(New Date(2032, 3, 17, 5, 0, 0), objShiftTime.DutyOut.Value)
+
+        ' The fill itself sets the shift in its own session's roster only, and a session without
+        ' rows fills nothing.
+        Dim strOtherSessionID As String = New BLGeneral.General.General().GetSessionID()
+        Dim objDutyRoster As New BLTimeAttendance.DutyRoster.DutyRoster
+        objDutyRoster.RunDutyAssign(New Date(2032, 3, 15), New Date(2032, 3, 16), CStr(intEmployeeID), strOtherSessionID)
+        Using objAnswerer As New MessageBoxAnswerer
+            objDutyRoster.RunAutoShiftFill(strSessionID)
+            objDutyRoster.RunAutoShiftFill(New BLGeneral.General.General().GetSessionID())
+            Assert.Empty(objAnswerer.Messages)
+        End Using
+        Dim DB As Microsoft.Practices.EnterpriseLibrary.Data.Database = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase()
+        For Each strSession As String In {strSessionID, strOtherSessionID}
+            Dim cmdShift As System.Data.Common.DbCommand = DB.GetSqlStringCommand("SELECT ShiftID FROM tmpDutyRoster WHERE EmployeeID = @EmployeeID AND ShiftDate = @ShiftDate AND SessionID = @SessionID")
+            DB.AddInParameter(cmdShift, "@EmployeeID", DbType.Int32, intEmployeeID)
+            DB.AddInParameter(cmdShift, "@ShiftDate", DbType.DateTime, New Date(2032, 3, 16))
+            DB.AddInParameter(cmdShift, "@SessionID", DbType.String, strSession)
+            Assert.Equal(strSession = strSessionID, Val(DB.ExecuteScalar(cmdShift) & "") = intNightShiftID)
+        Next
     End Sub
 
     <Fact>

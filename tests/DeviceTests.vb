@@ -167,6 +167,21 @@ Public Class DeviceTests
             End Using
             ' In and out of A, in of B.
             Assert.Equal({1, 1, 1, 0}, {CountLog(intEmployeeA, intMachineID, 1), CountLog(intEmployeeA, intMachineID, 0), CountLog(intEmployeeB, intMachineID, 1), CountLog(intEmployeeB, intMachineID, 0)})
+
+            ' A recorder on Com1 at the first baud rate of the list, 300.
+            Dim intComMachineID As Integer = CInt(New BLDevice.DeviceSetup().SaveMachineSetup(New CommonInfo.InOut.MachineInfo With {.Description = "Com Recorder", .ConnectionType = 1, .Port = 1, .BaudRate = 300}).Rows(0)("MachineID"))
+            IO.File.WriteAllLines(IO.Path.Combine(strFolder, "com_1_1.txt"), {"Log=" & intEnrollB & "|2037-03-02 12:00:00|0"})
+            frmUtilities.Close()
+            frmUtilities = New WinUI.frm_IO_TimeRecorderUtilities
+            Using objAnswerer As New MessageBoxAnswerer
+                frmUtilities.Show()
+                ClickMachine(frmUtilities, intComMachineID)
+                FormDriver.Find(Of DateTimePicker)(frmUtilities, "dt_FromDate").Value = New Date(2037, 3, 2)
+                FormDriver.Find(Of DateTimePicker)(frmUtilities, "dt_ToDate").Value = New Date(2037, 3, 2)
+                FormDriver.Find(Of Button)(frmUtilities, "btnImport").PerformClick()
+                Call New BLDevice.DeviceSetup().DeleteMachineSetup(intComMachineID)
+                Assert.Equal({"Successfully Imported 1 records."}, objAnswerer.Messages.ToArray())
+            End Using
         Finally
             frmUtilities.Close()
             Call New BLDevice.DeviceSetup().DeleteMachineSetup(intMachineID)

@@ -127,6 +127,13 @@ Public Class EmployeeMenuTests
         grdCustom.EditingControl.Text = "B+"
         grdCustom.EndEdit()
         CallPrivate(frmSetup, "SaveCustomEmployeeData")
+        ' Closed with the name cleared: the save that Yes starts is refused, and the form stays.
+        Find(Of TextBox)(frmSetup, "txtName").Text = ""
+        Using objAnswerer As New MessageBoxAnswerer
+            frmSetup.Close()
+            Assert.Equal({"Do you want to save the Changes?", "Please enter employee name."}, objAnswerer.Messages.ToArray())
+        End Using
+        Assert.True(frmSetup.Visible)
         CloseForm(frmSetup)
 
         Dim dtCustom As DataTable = New BLGeneral.Employee.Employee().GetCustomEmployeeData(intEmployeeID)
@@ -301,6 +308,10 @@ Public Class EmployeeMenuTests
         Dim objResign As New CommonInfo.General.EmployeeInfo With {.EmployeeID = intEmployeeID, .EnrollNumber = CInt(drEmployee("EnrollNumber")), .EmployeeCode = CStr(drEmployee("EmployeeCode")), .EmployeeName = "Resigned Employee", .DOE = Today, .LocationID = 1, .DOR = Today}
         objEmployee.SaveEmployee(objResign, True)
 
+        Dim intOtherID As Integer = NewEmployee("Other Resigned Employee")
+        Dim drOther As DataRow = objEmployee.GetEmployeebyID(intOtherID).Rows(0)
+        objEmployee.SaveEmployee(New CommonInfo.General.EmployeeInfo With {.EmployeeID = intOtherID, .EnrollNumber = CInt(drOther("EnrollNumber")), .EmployeeCode = CStr(drOther("EmployeeCode")), .EmployeeName = "Other Resigned Employee", .DOE = Today, .LocationID = 1, .DOR = Today}, True)
+
         Dim frmReactive As New WinUI.frm_GE_EmployeeReactive
         frmReactive.Show()
         ' Opening selects the first department; a department is no employee.
@@ -315,6 +326,18 @@ Public Class EmployeeMenuTests
         ' As btnSave_Click saves it.
         CallPrivate(frmReactive, "Get_Data")
         Assert.Equal(intEmployeeID, objEmployee.SaveEmployee(CType(FieldOf(frmReactive, "objEmployeeInfo"), CommonInfo.General.EmployeeInfo), chkResign.Checked))
+
+        ' Back to the reactivated one from a resigned one: its box is clear. Closed with its
+        ' initial cleared, the save that Yes starts is refused and the form stays.
+        tvTree.SelectedNode = tvTree.Nodes.Find("E" & intOtherID, True)(0)
+        tvTree.SelectedNode = tvTree.Nodes.Find("E" & intEmployeeID, True)(0)
+        Assert.False(chkResign.Checked)
+        Find(Of TextBox)(frmReactive, "txtEmpNo").Text = ""
+        Using objAnswerer As New MessageBoxAnswerer
+            frmReactive.Close()
+            Assert.Equal({"Do you want to save the Changes?", "Please enter Initial."}, objAnswerer.Messages.ToArray())
+        End Using
+        Assert.True(frmReactive.Visible)
         CloseForm(frmReactive)
 
         Assert.True(IsDBNull(objEmployee.GetEmployeebyID(intEmployeeID).Rows(0)("DOR")))

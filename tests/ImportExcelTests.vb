@@ -8,9 +8,14 @@ Public Class ImportExcelTests
 
     <Fact>
     Public Sub SheetOfTwoEmployeesIsOpenedMappedAndImported()
-        ' The demo licence holds 10 employees: the other tests' employees are cleared first.
+        ' The demo licence holds 10 employees: the other tests' employees are cleared first. One
+        ' stays stored, and the second goes to a department whose name holds an apostrophe.
         CalculateAttendanceFixture.Execute(Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(), "DELETE FROM tb_GE_Employee")
-        Dim frmImport As WinUI.frm_GE_ImportEmployee = OpenSheet({9241, "XL1", "Excel One", "My Company", "Head Office"}, {9242, "XL2", "Excel Two", "My Company", "Head Office"})
+        Dim objStored As New CommonInfo.General.EmployeeInfo With {.EnrollNumber = 9240, .EmployeeCode = "XL0", .EmployeeName = "Excel Zero", .DOE = Today, .LocationID = 1}
+        Call New BLGeneral.Employee.Employee().SaveEmployee(objStored, False)
+        Dim strDepartment As String = "Smith's Desk " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Call New BLGeneral.Location.Location().SaveLocation(New CommonInfo.General.LocationInfo With {.CompanyID = 1, .ParentID = 0, .Description = strDepartment})
+        Dim frmImport As WinUI.frm_GE_ImportEmployee = OpenSheet({9241, "XL1", "Excel One", "My Company", "Head Office"}, {9242, "XL2", "Excel Two", "My Company", strDepartment})
         Dim grdEmployee As DataGridView = Find(Of DataGridView)(frmImport, "grdEmployee")
         ' Row 0: each column's field chosen in its list by the text shown there.
         Dim strFields() As String = {"Enrolment Number", "Initial", "Employee Name", "Company", "Department"}
@@ -25,12 +30,12 @@ Public Class ImportExcelTests
         End Using
 
         Dim dtEmployee As DataTable = New BLGeneral.Employee.Employee().GetEmployee_Browser()
-        Assert.Equal({"9241 XL1 Excel One Head Office", "9242 XL2 Excel Two Head Office"},
+        Assert.Equal({"9240 XL0 Excel Zero Head Office", "9241 XL1 Excel One Head Office", "9242 XL2 Excel Two " & strDepartment},
                      dtEmployee.Select("", "EmployeeCode").Select(Function(dr) dr("@EnrollNumber") & " " & dr("EmployeeCode") & " " & dr("EmployeeName") & " " & dr("Location")).ToArray())
     End Sub
 
     <Fact>
-    Public Sub BlankInitialIsRefusedAndNothingIsImported()
+    Public Sub BlankInitialOrNameIsRefusedAndNothingIsImported()
         CalculateAttendanceFixture.Execute(Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(), "DELETE FROM tb_GE_Employee")
         Dim frmImport As WinUI.frm_GE_ImportEmployee = OpenSheet({9251, "XL3", "Excel Three", "My Company", "Head Office"}, {9252, Nothing, "Excel Four", "My Company", "Head Office"})
         Dim grdEmployee As DataGridView = Find(Of DataGridView)(frmImport, "grdEmployee")
@@ -40,15 +45,18 @@ Public Class ImportExcelTests
         Next
         Using objAnswerer As New MessageBoxAnswerer
             Find(Of ToolStripItem)(frmImport, "tspSave").PerformClick()
+            grdEmployee(1, 2).Value = "XL4"
+            grdEmployee(2, 1).Value = DBNull.Value
+            Find(Of ToolStripItem)(frmImport, "tspSave").PerformClick()
             frmImport.Close()
-            Assert.Equal({"Employee Initial must be filled."}, objAnswerer.Messages.ToArray())
+            Assert.Equal({"Employee Initial must be filled.", "Employee Name must be filled."}, objAnswerer.Messages.ToArray())
         End Using
         Assert.Equal(0, New BLGeneral.Employee.Employee().GetEmployee_Browser().Rows.Count)
     End Sub
 
     <Fact>
     Public Sub DataCellClickedRightAfterOpenIsCopiedAndPasted()
-        Dim frmImport As WinUI.frm_GE_ImportEmployee = OpenSheet({9261, "XL5", "Excel Five", "My Company", "Head Office"}, {9262, "XL6", "Excel Six", "My Company", "Head Office"})
+        Dim frmImport As WinUI.frm_GE_ImportEmployee = OpenSheet({9261, "XL5", "Excel Five", "My Company", "Head Office"}, {9262, Nothing, "Excel Six", "My Company", "Head Office"})
         Dim grdEmployee As DataGridView = Find(Of DataGridView)(frmImport, "grdEmployee")
         ' The second employee's name clicked with the mouse and copied, the first one's clicked and
         ' pasted over, from the grid's menu.
@@ -57,6 +65,14 @@ Public Class ImportExcelTests
         ClickWithMouse(grdEmployee, 2, 1)
         grdEmployee.ContextMenuStrip.Items("tspPaste").PerformClick()
         Assert.Equal({"Excel Six", "Excel Six"}, {grdEmployee(2, 1).Value, grdEmployee(2, 2).Value})
+        ' An empty cell copies as empty text; with no current cell Copy keeps the last copy.
+        ClickWithMouse(grdEmployee, 1, 2)
+        grdEmployee.ContextMenuStrip.Items("tspCopy").PerformClick()
+        grdEmployee.CurrentCell = Nothing
+        grdEmployee.ContextMenuStrip.Items("tspCopy").PerformClick()
+        ClickWithMouse(grdEmployee, 2, 1)
+        grdEmployee.ContextMenuStrip.Items("tspPaste").PerformClick()
+        Assert.Equal("", grdEmployee(2, 1).Value)
         frmImport.Close()
     End Sub
 

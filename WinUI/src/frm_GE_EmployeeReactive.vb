@@ -41,7 +41,7 @@ Public Class frm_GE_EmployeeReactive
             msg = MsgBox("Do you want to save the Changes?", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Information, Me.Text)
             If msg = vbYes Then
                 btnSave_Click(btnSave, New System.EventArgs)
-                e.Cancel = False
+                e.Cancel = IsSaveConfirm
             ElseIf msg = vbNo Then
                 e.Cancel = False
             ElseIf msg = vbCancel Then
@@ -232,12 +232,13 @@ Public Class frm_GE_EmployeeReactive
             txtDesignation.Text = CStr(IIf(IsDBNull(dr.Item("Designation")), "", dr.Item("Designation"))).Trim
             intLocationID = dr.Item("LocationID").ToString
             txtEmailAddress.Text = IIf(IsDBNull(dr.Item("Email")), "", dr.Item("Email"))
-            ' With no resignation date, chkResign and dtpDOR keep whatever state the previous
-            ' employee left them in.
             If Not IsDBNull(dr.Item("DOR")) Then
                 dtpDOR.Value = dr.Item("DOR")
                 chkResign.Checked = True
                 dtpDOR.Visible = True
+            Else
+                chkResign.Checked = False
+                dtpDOR.Visible = False
             End If
             SelectNode = intLocationID
             dt = objLocation.GetCompanyByLocationID(intLocationID)

@@ -31,11 +31,12 @@ Public Class frm_GE_EmployeeSetup
             Dim PickStyle As Integer = 0
             PickStyle = MsgBox("Do you want to save the Changes?", CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Information, MsgBoxStyle), Me.Text)
             Select Case PickStyle
-                ' Yes runs the normal save handler, then lets the form close.
+                ' Yes runs the normal save handler, then lets the form close unless a check stopped
+                ' the save (the flag then stays set).
                 Case MsgBoxResult.Yes
                     'save
                     Me.btnSave_Click(btnSave, New System.EventArgs)
-                    e.Cancel = False
+                    e.Cancel = IsSaveConfirm
                 Case MsgBoxResult.No
                     e.Cancel = False
                 Case MsgBoxResult.Cancel

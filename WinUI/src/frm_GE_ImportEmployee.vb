@@ -236,7 +236,7 @@ Public Class frm_GE_ImportEmployee
     Private Sub tspCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspCopy.Click
         ' The copied value is kept in strCellContent until the next copy; Paste writes it into
         ' every selected cell.
-        strCellContent = grdEmployee.CurrentCell.Value
+        If grdEmployee.CurrentCell IsNot Nothing Then strCellContent = grdEmployee.CurrentCell.Value & ""
     End Sub
     Private Sub tspPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspPaste.Click
         If grdEmployee.SelectedCells.Count > 0 Then
@@ -344,12 +344,16 @@ Public Class frm_GE_ImportEmployee
                 MsgBox("Employee Initial must be filled.", MsgBoxStyle.Critical, "NorlaRen")
                 strError = "ERR"
                 Exit For
+            ElseIf grdEmployee.Rows(r).Cells(namePos).Value.ToString = "" Then
+                MsgBox("Employee Name must be filled.", MsgBoxStyle.Critical, "NorlaRen")
+                strError = "ERR"
+                Exit For
             Else
                 If dtEmp.Rows.Count > 0 Then
                     ' Compares only with employees already stored. Red marks duplicates or a
                     ' non-numeric enrolment number; blue marks values not found in the
                     ' reference data.
-                    dtEmp.DefaultView.RowFilter = "EmployeeCode='" & grdEmployee.Rows(r).Cells(codePos).Value & "'"
+                    dtEmp.DefaultView.RowFilter = "EmployeeCode='" & Replace(grdEmployee.Rows(r).Cells(codePos).Value & "", "'", "''") & "'"
                     If dtEmp.DefaultView.Count > 0 Then
                         grdEmployee.Rows(r).Cells(codePos).Style.ForeColor = Color.Red
                         grdEmployee.Rows(r).Cells(codePos).ToolTipText = "Duplicate Employee Initial"
@@ -381,7 +385,7 @@ Public Class frm_GE_ImportEmployee
                 If dtEmp.Rows.Count > 0 Then
                     ' Reached only for numeric values, so the unquoted value forms a valid
                     ' comparison in the filter expression.
-                    dtEmp.DefaultView.RowFilter = "@EnrollNumber=" & grdEmployee.Rows(r).Cells(idPos).Value
+                    dtEmp.DefaultView.RowFilter = "[@EnrollNumber]=" & grdEmployee.Rows(r).Cells(idPos).Value
                     If dtEmp.DefaultView.Count > 0 Then
                         grdEmployee.Rows(r).Cells(idPos).Style.ForeColor = Color.Red
                         grdEmployee.Rows(r).Cells(idPos).ToolTipText = "Duplicate Finger Enrolment Number"
@@ -411,7 +415,7 @@ Public Class frm_GE_ImportEmployee
                         isDDNull = True
                         Exit For
                     Else
-                        dtComp.DefaultView.RowFilter = "Name='" & grdEmployee.Rows(r).Cells(compPos).Value & "'"
+                        dtComp.DefaultView.RowFilter = "Name='" & Replace(grdEmployee.Rows(r).Cells(compPos).Value & "", "'", "''") & "'"
                         If dtComp.DefaultView.Count <= 0 Then
                             grdEmployee.Rows(r).Cells(compPos).Style.ForeColor = Color.Blue
                             strError = "ERR"
@@ -438,7 +442,7 @@ Public Class frm_GE_ImportEmployee
                             strError = "ERR"
                             Exit For
                         Else
-                            dtLoc.DefaultView.RowFilter = "Description='" & grdEmployee.Rows(r).Cells(deptPos).Value & "'"
+                            dtLoc.DefaultView.RowFilter = "Description='" & Replace(grdEmployee.Rows(r).Cells(deptPos).Value & "", "'", "''") & "'"
                             If dtLoc.DefaultView.Count <= 0 Then
                                 grdEmployee.Rows(r).Cells(deptPos).Style.ForeColor = Color.Blue
                                 strError = "ERR"
@@ -460,7 +464,7 @@ Public Class frm_GE_ImportEmployee
                 For r As Integer = 1 To grdEmployee.Rows.Count - 2
                     ' Checks that the department belongs to the named company; both cells turn
                     ' blue otherwise.
-                    dtEmp.DefaultView.RowFilter = " Company='" & grdEmployee.Rows(r).Cells(compPos).Value & "' AND Location='" & grdEmployee.Rows(r).Cells(deptPos).Value & "'"
+                    dtEmp.DefaultView.RowFilter = " Company='" & Replace(grdEmployee.Rows(r).Cells(compPos).Value & "", "'", "''") & "' AND Location='" & Replace(grdEmployee.Rows(r).Cells(deptPos).Value & "", "'", "''") & "'"
                     If dtEmp.DefaultView.Count <= 0 Then
                         ' Only the text for the last failing row is kept, so the message names one
                         ' pair even when several rows fail.
@@ -496,7 +500,7 @@ Public Class frm_GE_ImportEmployee
                     dtDesig = objCombo.GetComboReference("Designation")
                     If dtDesig.Rows.Count > 0 Then
                         For r As Integer = 1 To grdEmployee.Rows.Count - 2
-                            dtDesig.DefaultView.RowFilter = "ComboValue='" & grdEmployee.Rows(r).Cells(desigPos).Value & "'"
+                            dtDesig.DefaultView.RowFilter = "ComboValue='" & Replace(grdEmployee.Rows(r).Cells(desigPos).Value & "", "'", "''") & "'"
                             If dtDesig.DefaultView.Count <= 0 Then
                                 grdEmployee.Rows(r).Cells(desigPos).Style.ForeColor = Color.Blue
                                 strError = "ERR"
@@ -596,7 +600,7 @@ Public Class frm_GE_ImportEmployee
                             objEmp.Email = IIf(IsDBNull(grdEmployee.Rows(r).Cells(c).Value) = True, "", grdEmployee.Rows(r).Cells(c).Value)
                         ElseIf grdEmployee.Rows(0).Cells(c).Value = "Designation" Then
 
-                            dtDesignation.DefaultView.RowFilter = "ComboValue='" & grdEmployee.Rows(r).Cells(c).Value & "'"
+                            dtDesignation.DefaultView.RowFilter = "ComboValue='" & Replace(grdEmployee.Rows(r).Cells(c).Value & "", "'", "''") & "'"
                             If dtDesignation.DefaultView.Count > 0 Then
                                 ' DesignationID is left unset when no designation matches.
                                 objEmp.DesignationID = dtDesignation.DefaultView(0)("ComboID")
@@ -609,7 +613,7 @@ Public Class frm_GE_ImportEmployee
                         ' row. The last match wins, and validation requires both columns to be
                         ' mapped.
                         If Not strCompany.Trim.Equals("") And Not strDepartment.Trim.Equals("") Then
-                            dtLocation.DefaultView.RowFilter = "Location='" & strDepartment & "' AND Company='" & strCompany & "'"
+                            dtLocation.DefaultView.RowFilter = "Location='" & Replace(strDepartment, "'", "''") & "' AND Company='" & Replace(strCompany, "'", "''") & "'"
                             If dtLocation.DefaultView.Count > 0 Then
                                 objEmp.LocationID = dtLocation.DefaultView(0)("LocationID")
                             End If

@@ -224,7 +224,10 @@ Public Class frm_IO_OnlineAttendance
 
             timerCount = timerCount + 1
         Catch ex As Exception
+            ' The timer waits while the box is up, so a failing tick shows one box at a time.
+            Timer1.Stop()
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Online Attendnace")
+            Timer1.Start()
         End Try
     End Sub
 

@@ -173,10 +173,9 @@ Public Class frm_IO_TimeRecorderUtilities
 
     Private Function ConnectDevice() As Boolean
         If grpCom.Visible Then
-            ' Both lists must have a selection. The baud-rate test is "> 0", so the first entry
-            ' (index 0) does not pass it. When either test fails the function reaches End Function
-            ' without a Return and yields False, the Boolean default.
-            If cboComport.SelectedIndex > -1 And cboBudrate.SelectedIndex > 0 Then
+            ' Both lists must have a selection. When either test fails the function reaches End
+            ' Function without a Return and yields False, the Boolean default.
+            If cboComport.SelectedIndex > -1 And cboBudrate.SelectedIndex > -1 Then
                 ' The stored port number is one more than the list index, so Com1 at index 0 is
                 ' passed as port 1.
                 Return objTimeRecorder.ConnectDevice(cboComport.SelectedIndex + 1, CType(cboBudrate.Text, Long), 1)

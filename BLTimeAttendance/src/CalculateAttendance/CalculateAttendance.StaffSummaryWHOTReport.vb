@@ -64,6 +64,9 @@ Partial Public Class CalculateAttendance
 
                     dtTemp2 = New DataTable
                     IntendHour = 0
+                    OffDay = 0
+                    LeaveDay = 0
+                    TempAtLeastHour = 0
                     DutyTime = ""
 
                     ' Rows must come in ascending CalculatedDate order, starting no earlier than

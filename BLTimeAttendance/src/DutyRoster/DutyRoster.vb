@@ -81,7 +81,7 @@ Public Class DutyRoster
                         ' employee's log rows must therefore be adjacent and in time order for the
                         ' DutyOut check below to hold.
                         If EmpID <> PEmp Then
-                            objDutyRosterDAL.UpdatetmpDutyRoster(SDutyType.ShiftID, CInt(EmpID), CDate(dtFrom))
+                            objDutyRosterDAL.UpdatetmpDutyRoster(SDutyType.ShiftID, CInt(EmpID), CDate(dtFrom), SessionID)
                             PEmp = EmpID
                             StimeOut = SDutyType.DutyOut
                         Else
@@ -89,7 +89,7 @@ Public Class DutyRoster
                             ' after the DutyOut of the shift filled last. Earlier presses count as
                             ' part of that shift and are skipped.
                             If (dtFrime.Value >= StimeOut.Value) Then
-                                objDutyRosterDAL.UpdatetmpDutyRoster(SDutyType.ShiftID, CInt(EmpID), CDate(dtFrom))
+                                objDutyRosterDAL.UpdatetmpDutyRoster(SDutyType.ShiftID, CInt(EmpID), CDate(dtFrom), SessionID)
                                 StimeOut = SDutyType.DutyOut
                             End If
                         End If

@@ -490,13 +490,14 @@ Namespace DutyRoster
         ''' No SessionID filter: every session holding this employee and date gets the shift.
         ''' </summary>
         Public Sub UpdatetmpDutyRoster(ByVal ShiftID As Integer, _
-                                     ByVal EmployeeID As Integer, ByVal ShiftDate As Date) Implements IDutyRosterDAL.UpdatetmpDutyRoster
+                                     ByVal EmployeeID As Integer, ByVal ShiftDate As Date, ByVal SessionID As String) Implements IDutyRosterDAL.UpdatetmpDutyRoster
             Dim strSQL As String = "UPDATE tmpDutyRoster SET ShiftID = @ShiftID " _
-                                   & " WHERE EmployeeID = @EmployeeID AND ShiftDate = @ShiftDate"
+                                   & " WHERE EmployeeID = @EmployeeID AND ShiftDate = @ShiftDate AND SessionID = @SessionID"
             Dim DBCmd As DbCommand = DB.GetSqlStringCommand(strSQL)
             DB.AddInParameter(DBCmd, "@ShiftID", DbType.Int32, ShiftID)
             DB.AddInParameter(DBCmd, "@EmployeeID", DbType.Int32, EmployeeID)
             DB.AddInParameter(DBCmd, "@ShiftDate", DbType.Date, ShiftDate)
+            DB.AddInParameter(DBCmd, "@SessionID", DbType.String, SessionID)
             DB.ExecuteNonQuery(DBCmd)
         End Sub
 

@@ -324,7 +324,7 @@ Public Class DutyRosterMSSQLDAL
         dbCMD = DB.GetSqlStringCommand(SQL)
         DB.AddInParameter(dbCMD, "@SessionID", DbType.String, SessionID)
         Dim d As System.Nullable(Of Date) = DB.ExecuteScalar(dbCMD)
-        Return d
+        Return d.GetValueOrDefault()
     End Function
 
     Public Function ReadToDate(ByVal SessionID As String) As Date Implements IDutyRosterDAL.ReadToDate
@@ -334,7 +334,7 @@ Public Class DutyRosterMSSQLDAL
         dbCMD = DB.GetSqlStringCommand(SQL)
         DB.AddInParameter(dbCMD, "@SessionID", DbType.String, SessionID)
         Dim d As System.Nullable(Of Date) = DB.ExecuteScalar(dbCMD)
-        Return d
+        Return d.GetValueOrDefault()
     End Function
 
     Public Function ResetDutyAssign(ByVal FromDate As Date, ByVal ToDate As Date, ByVal EmpCri As String) As Boolean Implements IDutyRosterDAL.ResetDutyAssign
@@ -393,16 +393,15 @@ Public Class DutyRosterMSSQLDAL
         Return dtblTemp
     End Function
 
-    Public Sub UpdatetmpDutyRoster(ByVal ShiftID As Integer, ByVal EmployeeID As Integer, ByVal ShiftDate As Date) Implements IDutyRosterDAL.UpdatetmpDutyRoster
-        ' With no SessionID filter, the shift changes for this employee and date in every
-        ' session's rows.
+    Public Sub UpdatetmpDutyRoster(ByVal ShiftID As Integer, ByVal EmployeeID As Integer, ByVal ShiftDate As Date, ByVal SessionID As String) Implements IDutyRosterDAL.UpdatetmpDutyRoster
         Dim strSQL As String = "UPDATE tmpDutyRoster SET ShiftID = @ShiftID " & _
-                                " WHERE EmployeeID = @EmployeeID AND ShiftDate = @ShiftDate"
+                                " WHERE EmployeeID = @EmployeeID AND ShiftDate = @ShiftDate AND SessionID = @SessionID"
         Dim dbCommand As System.Data.Common.DbCommand
         dbCommand = DB.GetSqlStringCommand(strSQL)
         DB.AddInParameter(dbCommand, "@ShiftID", DbType.Int32, ShiftID)
         DB.AddInParameter(dbCommand, "@EmployeeID", DbType.Int32, EmployeeID)
         DB.AddInParameter(dbCommand, "@ShiftDate", DbType.Date, ShiftDate)
+        DB.AddInParameter(dbCommand, "@SessionID", DbType.String, SessionID)
         DB.ExecuteNonQuery(dbCommand)
     End Sub
 

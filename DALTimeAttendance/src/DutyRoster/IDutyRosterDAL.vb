@@ -38,7 +38,7 @@ Namespace DutyRoster
         ''' <summary>
         ''' This is a Sub, so no result comes back.
         ''' </summary>
-        Sub UpdatetmpDutyRoster(ByVal ShiftID As Integer, ByVal EmployeeID As Integer, ByVal ShiftDate As Date)
+        Sub UpdatetmpDutyRoster(ByVal ShiftID As Integer, ByVal EmployeeID As Integer, ByVal ShiftDate As Date, ByVal SessionID As String)
         Function FillComboData() As DataTable
         Function DisplayLeave() As DataTable
         Function AutoShiftFill(ByVal SessionID As String) As DataTable

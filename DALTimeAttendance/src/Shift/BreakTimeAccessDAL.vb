@@ -63,12 +63,20 @@ Public Class BreakTimeAccessDAL
             strSQL += " FROM (( tb_TA_AttendanceDailyBreakTime TDB INNER JOIN tb_GE_Employee E"
             strSQL += " ON  TDB.EmployeeID=E.EmployeeID)  LEFT JOIN TB_GE_Location L ON L.LocationID=E.LocationID) "
             strSQL += " WHERE  CalculatedDate between @FromDate AND @ToDate"
-            strSQL += " AND TDB.EmployeeID IN (" + EmpCri + ")"
+            Dim ids() As String = EmpCri.Split(","c)
+            Dim pNames(ids.Length - 1) As String
+            For i As Integer = 0 To ids.Length - 1
+                pNames(i) = "@EmpID" & i
+            Next
+            strSQL += " AND TDB.EmployeeID IN (" + String.Join(",", pNames) + ")"
             strSQL += " ORDER BY TDB.EmployeeID,CalculatedDate ASC"
 
             cmd = DB.GetSqlStringCommand(strSQL)
             DB.AddInParameter(cmd, "@FromDate", DbType.Date, FromDate.Date)
             DB.AddInParameter(cmd, "@ToDate", DbType.Date, ToDate.Date)
+            For i As Integer = 0 To ids.Length - 1
+                DB.AddInParameter(cmd, pNames(i), DbType.Int32, Integer.Parse(ids(i).Trim()))
+            Next
             dt.Load(DB.ExecuteReader(cmd))
         End If
         Return dt
