@@ -154,6 +154,9 @@ Public Class DeviceTests
         ' Three punches of the two employees, one of an enroll number no employee has, one of another day.
         IO.File.WriteAllLines(DeviceFile(strIP), {"Log=" & intEnrollA & "|2037-03-02 08:00:00|0", "Log=" & intEnrollB & "|2037-03-02 08:05:00|0", _
                                                  "Log=" & intEnrollA & "|2037-03-02 17:00:00|1", "Log=987654|2037-03-02 09:00:00|0", "Log=" & intEnrollB & "|2037-03-03 08:00:00|0"})
+        ' And a recorder on Com1 at the first baud rate of the list, 300, with one punch of B.
+        Dim intComMachineID As Integer = CInt(New BLDevice.DeviceSetup().SaveMachineSetup(New CommonInfo.InOut.MachineInfo With {.Description = "Com Recorder", .ConnectionType = 1, .Port = 1, .BaudRate = 300}).Rows(0)("MachineID"))
+        IO.File.WriteAllLines(IO.Path.Combine(strFolder, "com_1_1.txt"), {"Log=" & intEnrollB & "|2037-03-02 12:00:00|0"})
         Dim frmUtilities As New WinUI.frm_IO_TimeRecorderUtilities
         Try
             Using objAnswerer As New MessageBoxAnswerer
@@ -163,28 +166,16 @@ Public Class DeviceTests
                 FormDriver.Find(Of DateTimePicker)(frmUtilities, "dt_ToDate").Value = New Date(2037, 3, 2)
                 FormDriver.Find(Of Button)(frmUtilities, "btnImport").PerformClick()
                 FormDriver.Find(Of Button)(frmUtilities, "btnImport").PerformClick()
-                Assert.Equal({"Successfully Imported 3 records.", "Successfully Imported 0 records."}, objAnswerer.Messages.ToArray())
+                ClickMachine(frmUtilities, intComMachineID)
+                FormDriver.Find(Of Button)(frmUtilities, "btnImport").PerformClick()
+                Assert.Equal({"Successfully Imported 3 records.", "Successfully Imported 0 records.", "Successfully Imported 1 records."}, objAnswerer.Messages.ToArray())
             End Using
             ' In and out of A, in of B.
             Assert.Equal({1, 1, 1, 0}, {CountLog(intEmployeeA, intMachineID, 1), CountLog(intEmployeeA, intMachineID, 0), CountLog(intEmployeeB, intMachineID, 1), CountLog(intEmployeeB, intMachineID, 0)})
-
-            ' A recorder on Com1 at the first baud rate of the list, 300.
-            Dim intComMachineID As Integer = CInt(New BLDevice.DeviceSetup().SaveMachineSetup(New CommonInfo.InOut.MachineInfo With {.Description = "Com Recorder", .ConnectionType = 1, .Port = 1, .BaudRate = 300}).Rows(0)("MachineID"))
-            IO.File.WriteAllLines(IO.Path.Combine(strFolder, "com_1_1.txt"), {"Log=" & intEnrollB & "|2037-03-02 12:00:00|0"})
-            frmUtilities.Close()
-            frmUtilities = New WinUI.frm_IO_TimeRecorderUtilities
-            Using objAnswerer As New MessageBoxAnswerer
-                frmUtilities.Show()
-                ClickMachine(frmUtilities, intComMachineID)
-                FormDriver.Find(Of DateTimePicker)(frmUtilities, "dt_FromDate").Value = New Date(2037, 3, 2)
-                FormDriver.Find(Of DateTimePicker)(frmUtilities, "dt_ToDate").Value = New Date(2037, 3, 2)
-                FormDriver.Find(Of Button)(frmUtilities, "btnImport").PerformClick()
-                Call New BLDevice.DeviceSetup().DeleteMachineSetup(intComMachineID)
-                Assert.Equal({"Successfully Imported 1 records."}, objAnswerer.Messages.ToArray())
-            End Using
         Finally
             frmUtilities.Close()
             Call New BLDevice.DeviceSetup().DeleteMachineSetup(intMachineID)
+            Call New BLDevice.DeviceSetup().DeleteMachineSetup(intComMachineID)
         End Try
     End Sub
 

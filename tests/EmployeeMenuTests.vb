@@ -59,6 +59,18 @@ Public Class EmployeeMenuTests
         Return grdGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(ColumnIndex).Value) = Value).Index
     End Function
 
+    ''' <summary>
+    ''' The form is closed and Yes answers its save prompt; the save is refused with Message and
+    ''' the form stays open with the edits.
+    ''' </summary>
+    Private Shared Sub CloseIsRefused(ByVal frmForm As Form, ByVal Message As String)
+        Using objAnswerer As New MessageBoxAnswerer
+            frmForm.Close()
+            Assert.Equal({"Do you want to save the Changes?", Message}, objAnswerer.Messages.ToArray())
+        End Using
+        Assert.True(frmForm.Visible)
+    End Sub
+
     ''' <summary>The form is closed without its save prompt (that ends in a message box).</summary>
     Private Shared Sub CloseForm(ByVal frmForm As Form)
         frmForm.GetType().GetField("IsSaveConfirm", ANY_MEMBER).SetValue(frmForm, False)
@@ -127,13 +139,8 @@ Public Class EmployeeMenuTests
         grdCustom.EditingControl.Text = "B+"
         grdCustom.EndEdit()
         CallPrivate(frmSetup, "SaveCustomEmployeeData")
-        ' Closed with the name cleared: the save that Yes starts is refused, and the form stays.
         Find(Of TextBox)(frmSetup, "txtName").Text = ""
-        Using objAnswerer As New MessageBoxAnswerer
-            frmSetup.Close()
-            Assert.Equal({"Do you want to save the Changes?", "Please enter employee name."}, objAnswerer.Messages.ToArray())
-        End Using
-        Assert.True(frmSetup.Visible)
+        CloseIsRefused(frmSetup, "Please enter employee name.")
         CloseForm(frmSetup)
 
         Dim dtCustom As DataTable = New BLGeneral.Employee.Employee().GetCustomEmployeeData(intEmployeeID)
@@ -327,17 +334,12 @@ Public Class EmployeeMenuTests
         CallPrivate(frmReactive, "Get_Data")
         Assert.Equal(intEmployeeID, objEmployee.SaveEmployee(CType(FieldOf(frmReactive, "objEmployeeInfo"), CommonInfo.General.EmployeeInfo), chkResign.Checked))
 
-        ' Back to the reactivated one from a resigned one: its box is clear. Closed with its
-        ' initial cleared, the save that Yes starts is refused and the form stays.
+        ' Back to the reactivated one from a resigned one: its box is clear.
         tvTree.SelectedNode = tvTree.Nodes.Find("E" & intOtherID, True)(0)
         tvTree.SelectedNode = tvTree.Nodes.Find("E" & intEmployeeID, True)(0)
         Assert.False(chkResign.Checked)
         Find(Of TextBox)(frmReactive, "txtEmpNo").Text = ""
-        Using objAnswerer As New MessageBoxAnswerer
-            frmReactive.Close()
-            Assert.Equal({"Do you want to save the Changes?", "Please enter Initial."}, objAnswerer.Messages.ToArray())
-        End Using
-        Assert.True(frmReactive.Visible)
+        CloseIsRefused(frmReactive, "Please enter Initial.")
         CloseForm(frmReactive)
 
         Assert.True(IsDBNull(objEmployee.GetEmployeebyID(intEmployeeID).Rows(0)("DOR")))
