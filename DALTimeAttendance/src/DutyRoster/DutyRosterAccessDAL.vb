@@ -487,7 +487,7 @@ Namespace DutyRoster
         End Function
 
         ''' <summary>
-        ''' No SessionID filter: every session holding this employee and date gets the shift.
+        ''' Only the given session's row of this employee and date gets the shift.
         ''' </summary>
         Public Sub UpdatetmpDutyRoster(ByVal ShiftID As Integer, _
                                      ByVal EmployeeID As Integer, ByVal ShiftDate As Date, ByVal SessionID As String) Implements IDutyRosterDAL.UpdatetmpDutyRoster
